@@ -1,0 +1,64 @@
+Partial Class PatientPrescription
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmbSeDoctor As System.Windows.Forms.ComboBox
+    Friend WithEvents Err As System.Windows.Forms.ErrorProvider
+    Friend WithEvents GrpSearch As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdSearch As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cmbSePat As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdPrint As System.Windows.Forms.Button
+    Friend WithEvents cmdPrintPres As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdEdit As System.Windows.Forms.Button
+    Friend WithEvents cmdClear As System.Windows.Forms.Button
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents gridPatMed As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents dtpDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtPrescri As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cmbDoctor As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmbPatient As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents pansepat As System.Windows.Forms.Panel
+    Friend WithEvents gridsepat As System.Windows.Forms.DataGridView
+    Friend WithEvents txtsepat As System.Windows.Forms.TextBox
+    Friend WithEvents picExit As System.Windows.Forms.PictureBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents CachedDocPresDiffPatnt1 As VeterinaryGate.CachedDocPresDiffPatnt
+    Friend WithEvents PnlDiag As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents gridViewDiagnosis As System.Windows.Forms.DataGridView
+    Friend WithEvents cmbDiagnosis As System.Windows.Forms.ComboBox
+    Friend WithEvents txtseproduct As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents panseprod As System.Windows.Forms.Panel
+    Friend WithEvents gridseprod As System.Windows.Forms.DataGridView
+    Friend WithEvents btnex As System.Windows.Forms.PictureBox
+    Friend WithEvents cmdprintgr As System.Windows.Forms.Button
+    Friend WithEvents Dtfrom As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtto As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents PicDelete As System.Windows.Forms.PictureBox
+    Friend WithEvents PicAddNew As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents CmbOwner As System.Windows.Forms.ComboBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents cmbseowner As System.Windows.Forms.ComboBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents cmbsepet As System.Windows.Forms.ComboBox
+
+End Class
