@@ -6,6 +6,7 @@ Partial Public Class FrmAPP_Info
     ''' </summary>
     Public AppID As Integer
     Public TXTFORM As String
+    Public TXTTO As String
 
     Dim StrFrom As String
     Dim OwnerId As Double

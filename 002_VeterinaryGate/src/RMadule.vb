@@ -151,8 +151,8 @@ Module RMadule
                          ByVal strQuery As String, _
                          Optional ByVal FirstItem As String = "", Optional ByVal intValue As Double = 0)
 
-        Dim listCmd As New OleDb.OleDbCommand()
-        Dim listAd As New OleDb.OleDbDataAdapter()
+        Dim listCmd As New JetOleDb.OleDbCommand()
+        Dim listAd As New JetOleDb.OleDbDataAdapter()
         Dim dt As New DataTable()
 
         Dim itemFound As Double = 0
@@ -470,6 +470,111 @@ Module RMadule
         Vaccination_Vaccination
 
         LabTest
+
+        ' The names frmReport chooses by. Where a form sets an older name above for the same
+        ' report class, the new name takes that value, so both open the same report.
+        COMPANY_Deposit = Deposit
+        PRESCRIPTION_LIST = PresList
+        TREATMENT_charge_LIST = Treatment
+        TREATMENT_GR = TreatmentGR
+        TREATMENT_TR = TreatmentTR
+        TREATMENT_INSURANCE = TreatmentINC
+        TREATMENT_SPECIALITY = Treatmentspec
+        Doctor_STUFF = DoctorStuff
+        INSURANCE_LIST = InsuranceCompanies
+        PETGROUP_LIST = PatientGroup
+        SPECIALITY_LIST = Specialities
+        REFERRAL_LIST = Referral
+        SUPPLIER_LIST = Suppliers
+        DISEASE_LIST = Disease
+        GR_PATIENTFILE = PatientFile
+        Pet_FILE = PetFile
+        Patient_Declartion_INFO = PatientInfo
+        PATIENT_MEDICAL_Info = PatientMedical
+        APPOINTMENT_LIST = Appointment
+        APPOINTMENT_LIST_BY_DOCTOR = AppointmentAll
+        APPOINTMENT_LIST_Patient = AppointmentPatnt
+        APPOINTMENT_LIST_BY_DOCTOR_All_Patient = AppointmentAllPatnt
+        Doctor_Patient_Medical_Report = DoctorPatientMedReportttt
+        PRESCRIPTION_ALL = DocPresDiffPatnt
+        BY_STATE_GR_PATIENTFILE = PatFileStateName
+        Patient_All_Info = PatMidAllNames
+        Doctor_All_Info = DocMidAllNames
+        Expenses_LIST = Expenses
+        Expenses_Categ = GRExp
+        Expenses_Categ_Year = GRExpYear
+        Invoices_LIST = Invoices
+        BALANCES = PBalance
+        PETGROUP_Grp = groups
+        Expenses_CATEG_MONTH = GRExpcateg_month
+        APPOINTMENT_LIST_BY_one_DOCTOR_gr = GROneDocApp
+        APPOINTMENT_LIST_BY_Doctor_gr = GRDoctorApp
+        BY_sex = GRSex
+        BY_provider = GrProviderpat
+        BIOLOGIC = GRWeight
+        TREATMNTS_DOCTOR = GRTreatment
+        BY_NATION = GrNationality
+        BY_CITY = Grpat_City
+        BY_DISEASE = GRDisease
+        Products_LIST = Product
+        Products_LIST_CAT = ProdCat
+        Products_LIST_FORM = ProdForm
+        Products_LIST_Size = ProdSize
+        Products_LIST_Strength = ProdStrength
+        Products_LIST_Price = ProdPrice
+        DESPENSE_ALL = Dispense
+        DESPENSE_INFO = Dispense_Info
+        balance_dispence = Dispense_Balance
+        Purchase_LIST = Purchase
+        Purchase_LIST_info = Purchase_Info
+        Purchase_LIST_product = Purchase_Product
+        PATIENTS_Country = Patient_Country
+        PATIENTS_CITY = Patient_City
+        PATIENTS_OWNERTYPE = OwnerType
+        PAT_BY_DOC = Patient_DoctorView
+        BY_patient = Pet_Owner
+        BY_DOCTOR = Pet_Doctor
+        Pet_BY_INSURANCE = Pet_Insurance
+        Pet_BY_PROVIDER = Pet_Provider
+        BY_BREED = Pet_Breed
+        BY_PETTYpe = Pet_Type
+        BY_GENDER = Pet_Sex
+        INV_ByDR = invoice_doctor
+        INV_ByTREAT = invoice_dtreatment
+        INV_ByINSURANCE = invoice_insurance
+        INV_ByPROV = invoice_provider
+        PRODRETAILL = ProdRetailPrice
+        PROD_SUPPPLIER = Prodsupp
+        PRESCRIPTION_logo = pres_logo
+        PRESCRIPTION_ALL_logo = DocPresDiffPatnt_logo
+        Purchase_LIST_info_LOGO = Purchase_Info_logo
+        DESPENSE_INFO_LOGO = Dispense_Info_logo
+        Invoice_Qoutation_logo = Qoutation_BRITISH_logo
+        INV_BY_DOC_WITH_GRAPH = Inv_Doc_Graph
+        INV_BY_SPEC_WITH_GRAPH = Inv_spec_Graph
+        INV_BY_INSUR_WITH_GRAPH = Inv_Insu_Graph
+        INV_BY_PROV_WITH_GRAPH = Inv_Prov_Graph
+        INV_BY_PAY_WITH_GRAPH = Inv_pay_Graph
+        INV_BY_TREAT_WITH_GRAPH = Inv_treat_Graph
+        PRODUCT_PRES_GRAPH = graph_pres_prod
+        Dispense_doctor = Despense_doctor
+        Dispense_patient = Despense_patient
+        Dispense_pet = Despense_Pet
+        Dispense_pro = Dis_product
+        stock_all = Stock
+        remind_follow_up = remind_follow
+        VACCINATION_LIST = Vaccination
+        VACCINATION_LIST_PETS = Vaccination_Pet
+        VACCINATION_LIST_OWNER = Vaccination_Owner
+        VACCINATION_LIST_DOCTOR = Vaccination_Doctor
+        VACCINATION_LIST_Vaccination = Vaccination_Vaccination
+        ANIMAL_LAB_TEST = LabTest
+        BY_LABTEST = GrLabTest
+        ' No older name picks these report classes; they take the next free values.
+        INVOICE_BRITISH = LabTest + 1
+        BY_Insurance
+        PRFIT_LOSS_DTEAL
+        Invoice_patient
     End Enum
 
 

@@ -219,7 +219,7 @@ Partial Public Class frmApp
         Dr = cmd.ExecuteReader
 
         Dim AppID As Integer = 0
-        Dim cmd1 As New OleDbCommand()
+        Dim cmd1 As New JetOleDb.OleDbCommand()
         Dim Invoiced As Boolean = False
 
         cmd1.Connection = cn
@@ -250,7 +250,7 @@ Partial Public Class frmApp
             ' Any Invoices row with Inv_Paid_App equal to this appointment marks it as invoiced.
             ' Invoiced cells take HasInvoice instead of the status colour.
             cmd1.CommandText = "Select * from Invoices where Inv_Paid_App=" & AppID
-            Dim Dr1 As OleDbDataReader = cmd1.ExecuteReader
+            Dim Dr1 As JetOleDb.OleDbDataReader = cmd1.ExecuteReader
             If Dr1.HasRows = True Then
                 Dr1.Close()
                 Invoiced = True

@@ -181,6 +181,62 @@ Partial Public Class frmInvoice
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         PASESR1()
     End Sub
+
+    Private Sub PASESR()
+        Dim N As Boolean = False
+        Try
+            ' An empty box resets the chosen owner and leaves the result list as it was.
+            If Trim(Txtpatient.Text) = "" Then
+                patientId = 0
+                Return
+            End If
+            ' Numeric text searches by registration or mobile number, other text by name.
+            N = IsNumeric(Trim(Txtpatient.Text))
+            grdpatient.DataSource = PatientSearch(N, cmbpn.SelectedIndex, cmbrec.SelectedIndex, Trim(Txtpatient.Text))
+            With grdpatient
+                .Columns(0).Visible = False
+                .Columns(1).HeaderCell.Value = "Owner Name"
+                .Columns(4).HeaderCell.Value = "Mobile"
+                .Columns(3).Visible = False
+                .Columns(2).Visible = False
+                .Columns(5).Visible = False
+                .Columns(6).Visible = False
+                .Columns(7).Visible = False
+            End With
+        Catch ex As Exception
+        End Try
+        grdpatient.Visible = True
+        PnlPatient.Visible = True
+        PictureBox3.Visible = True
+    End Sub
+
+    Private Sub PASESR1()
+        Dim N As Boolean = False
+        Try
+            If Trim(TextBox2.Text) = "" Then
+                SepatientId = 0
+                Return
+            End If
+            N = IsNumeric(Trim(TextBox2.Text))
+            ' ComboBox2 and ComboBox1 fill the same argument positions that cmbpn and cmbrec fill
+            ' in PASESR.
+            GrdSePatient.DataSource = PatientSearch(N, ComboBox2.SelectedIndex, ComboBox1.SelectedIndex, Trim(TextBox2.Text))
+            With GrdSePatient
+                .Columns(0).Visible = False
+                .Columns(1).HeaderCell.Value = "Owner Name"
+                .Columns(4).HeaderCell.Value = "Mobile"
+                .Columns(3).Visible = False
+                .Columns(2).Visible = False
+                .Columns(5).Visible = False
+                .Columns(6).Visible = False
+                .Columns(7).Visible = False
+            End With
+        Catch ex As Exception
+        End Try
+        GrdSePatient.Visible = True
+        PnlSePatient.Visible = True
+        PicSeClose.Visible = True
+    End Sub
 #End Region
 
 #Region "Record Sliction From Grid"

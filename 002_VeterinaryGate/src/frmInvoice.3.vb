@@ -89,7 +89,7 @@ Partial Public Class frmInvoice
         gridView()
         ' This is set after cmbMadeBy is filled, so the text can match an item already in the
         ' list.
-        cmbMadeBy.Text = Employer
+        cmbMadeBy.Text = Employee
         cmdSave.Enabled = True
         FormValidate(Me)
         ' The form opens ready for a new invoice: Save is enabled, while Edit and Delete stay off.

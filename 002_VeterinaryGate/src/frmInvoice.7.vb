@@ -23,7 +23,7 @@ Partial Public Class frmInvoice
         dtpDate.Value = Now
 
         txtinvoice.Text = ""
-        cmbMadeBy.Text = Employer
+        cmbMadeBy.Text = Employee
         txtNotes.Text = ""
         cmbPayMode.SelectedIndex = 0
 

@@ -59,7 +59,7 @@ Partial Public Class frmInvoice
                 SelectCombo(cmbDoctor, DocC, "")
 
                 Dim CC As Integer
-                CC = cmbDoctor.GetItemData(-1)
+                CC = GetItemData(cmbDoctor, -1)
                 State()
                 Sql = "SELECT EMPLOYEES.empId, DEPARTMENTS.dept_name " & _
                 "FROM EMPLOYEES INNER JOIN DEPARTMENTS " & _
@@ -390,7 +390,7 @@ Partial Public Class frmInvoice
         End If
 
         Dim tID As Integer
-        tID = CmbTreat.GetItemData(-1)
+        tID = GetItemData(CmbTreat, -1)
         If tID = 0 Then Exit Sub
 
         ' Both "-Select-" and "Select" count as no company.

@@ -205,12 +205,12 @@ Partial Public Class frmTreatment
         Next
     End Sub
     ''' <summary>
-    ''' Resets the form for a new entry. Clear(Me) runs first, and the explicit resets after it set
-    ''' the defaults that Clear does not set. The reset then regenerates the code, refreshes the
+    ''' Resets the form for a new entry. ResetForm(Me) runs first, and the explicit resets after it set
+    ''' the defaults that ResetForm does not set. The reset then regenerates the code, refreshes the
     ''' grid and leaves only Save enabled.
     ''' </summary>
     Private Sub clearMe()
-        Clear(Me)
+        ResetForm(Me)
         txtPrice.Enabled = True
         cmbCharge.SelectedIndex = 0
         ' Sets the id to 0 while Edit and Delete are disabled below, so no loaded record remains

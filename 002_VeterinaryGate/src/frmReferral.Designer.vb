@@ -1,0 +1,133 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmReferral
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.txtName = New System.Windows.Forms.TextBox
+        Me.cmdSave = New System.Windows.Forms.Button
+        Me.cmdEdit = New System.Windows.Forms.Button
+        Me.cmdDelete = New System.Windows.Forms.Button
+        Me.cmdClear = New System.Windows.Forms.Button
+        Me.cmdClose = New System.Windows.Forms.Button
+        Me.gridReferral = New System.Windows.Forms.DataGridView
+        CType(Me.gridReferral, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(12, 15)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Text = "Referral name"
+        '
+        'txtName
+        '
+        Me.txtName.Location = New System.Drawing.Point(100, 12)
+        Me.txtName.Name = "txtName"
+        Me.txtName.Size = New System.Drawing.Size(318, 20)
+        Me.txtName.TabIndex = 0
+        '
+        'cmdSave
+        '
+        Me.cmdSave.Location = New System.Drawing.Point(12, 45)
+        Me.cmdSave.Name = "cmdSave"
+        Me.cmdSave.Size = New System.Drawing.Size(75, 23)
+        Me.cmdSave.TabIndex = 1
+        Me.cmdSave.Text = "Save"
+        Me.cmdSave.UseVisualStyleBackColor = False
+        '
+        'cmdEdit
+        '
+        Me.cmdEdit.Location = New System.Drawing.Point(93, 45)
+        Me.cmdEdit.Name = "cmdEdit"
+        Me.cmdEdit.Size = New System.Drawing.Size(75, 23)
+        Me.cmdEdit.TabIndex = 2
+        Me.cmdEdit.Text = "Edit"
+        Me.cmdEdit.UseVisualStyleBackColor = False
+        '
+        'cmdDelete
+        '
+        Me.cmdDelete.Location = New System.Drawing.Point(174, 45)
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(75, 23)
+        Me.cmdDelete.TabIndex = 3
+        Me.cmdDelete.Text = "Delete"
+        Me.cmdDelete.UseVisualStyleBackColor = False
+        '
+        'cmdClear
+        '
+        Me.cmdClear.Location = New System.Drawing.Point(255, 45)
+        Me.cmdClear.Name = "cmdClear"
+        Me.cmdClear.Size = New System.Drawing.Size(75, 23)
+        Me.cmdClear.TabIndex = 4
+        Me.cmdClear.Text = "Clear"
+        Me.cmdClear.UseVisualStyleBackColor = False
+        '
+        'cmdClose
+        '
+        Me.cmdClose.Location = New System.Drawing.Point(343, 45)
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Size = New System.Drawing.Size(75, 23)
+        Me.cmdClose.TabIndex = 5
+        Me.cmdClose.Text = "Close"
+        Me.cmdClose.UseVisualStyleBackColor = False
+        '
+        'gridReferral
+        '
+        Me.gridReferral.AllowUserToAddRows = False
+        Me.gridReferral.AllowUserToDeleteRows = False
+        Me.gridReferral.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.gridReferral.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.gridReferral.Location = New System.Drawing.Point(12, 78)
+        Me.gridReferral.MultiSelect = False
+        Me.gridReferral.Name = "gridReferral"
+        Me.gridReferral.ReadOnly = True
+        Me.gridReferral.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.gridReferral.Size = New System.Drawing.Size(406, 278)
+        Me.gridReferral.TabIndex = 6
+        '
+        'frmReferral
+        '
+        Me.ClientSize = New System.Drawing.Size(430, 368)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.txtName)
+        Me.Controls.Add(Me.cmdSave)
+        Me.Controls.Add(Me.cmdEdit)
+        Me.Controls.Add(Me.cmdDelete)
+        Me.Controls.Add(Me.cmdClear)
+        Me.Controls.Add(Me.cmdClose)
+        Me.Controls.Add(Me.gridReferral)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.Name = "frmReferral"
+        CType(Me.gridReferral, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtName As System.Windows.Forms.TextBox
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmdEdit As System.Windows.Forms.Button
+    Friend WithEvents cmdDelete As System.Windows.Forms.Button
+    Friend WithEvents cmdClear As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents gridReferral As System.Windows.Forms.DataGridView
+End Class
