@@ -93,14 +93,14 @@ Module MainModule
     End Sub
 
     ''''''''''''''''''''''''''''''''''''''' Dates
+    'clear a date picker's own format back to the short date
     Public Sub CL_DateFormat(ByVal dtp As DateTimePicker)
-        DtpForamt = LocalFormat
-        DateFormate = LocalFormat
-        dtp.Format = DateTimePickerFormat.Custom
+        dtp.Format = DateTimePickerFormat.Short
     End Sub
 
+    'the clinic's date format for a date picker
+
     Public Sub ApplyFormat(ByVal dtp As DateTimePicker)
-        If DtpForamt = "" Then DtpForamt = LocalFormat
         dtp.Format = DateTimePickerFormat.Custom
         dtp.CustomFormat = DtpForamt
     End Sub
