@@ -150,7 +150,7 @@ Partial Public Class frmTreatment
 
 
                 Dim adjm As Object = Split(.Rows(y).Cells(29).Value, ",")
-                If adjm(0) = 0 Then
+                If adjm(0) = "0" Then
                     chk = True
                 Else
                     chk = False
@@ -160,11 +160,11 @@ Partial Public Class frmTreatment
                 Next
 
                 For i = 0 To UBound(adjm)
-                    CheckItem(ClbIns, True, adjm(i), "")
+                    CheckItem(ClbIns, True, Val(adjm(i)), "")
                 Next
 
                 Dim adjmg As Object = Split(.Rows(y).Cells(30).Value, ",")
-                If adjmg(0) = 0 Then
+                If adjmg(0) = "0" Then
                     chk = True
                 Else
                     chk = False
@@ -174,7 +174,7 @@ Partial Public Class frmTreatment
                 Next
 
                 For i = 0 To UBound(adjmg)
-                    CheckItem(ClbCompany, True, adjmg(i), "")
+                    CheckItem(ClbCompany, True, Val(adjmg(i)), "")
                 Next
 
 

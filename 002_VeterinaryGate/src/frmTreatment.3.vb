@@ -474,12 +474,12 @@ Partial Public Class frmTreatment
                         cmd.CommandText = Sql
                         cmd.Parameters.Clear()
                         cmd.Parameters.AddWithValue("@TreatName", Trim(txtTreatment.Text))
-                        cmd.Parameters.AddWithValue("@TreatCode", Trim(Txtcode.Text))
                         cmd.Parameters.AddWithValue("@TreatPrice", Trim(txtPrice.Text))
                         cmd.Parameters.AddWithValue("@InsPrice", Trim(txtInsPrice.Text))
                         cmd.Parameters.AddWithValue("@InsPercent", Trim(txtInsPercent.Text))
                         cmd.Parameters.AddWithValue("@GroupPrice", Trim(txtGroPrice.Text))
                         cmd.Parameters.AddWithValue("@GroupPercent", Trim(txtGroPercent.Text))
+                        cmd.Parameters.AddWithValue("@TreatCode", Trim(Txtcode.Text))
                         cmd.ExecuteNonQuery()
                         ' The command object is shared, so its parameters are cleared to keep them
                         ' out of the next query.

@@ -19,7 +19,11 @@ Partial Public Class frmTreatment
     Friend WithEvents cmbIns As System.Windows.Forms.ComboBox
     Friend WithEvents cbGroupsAll As System.Windows.Forms.CheckBox
 
-    Private Sub frmTreatment_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub frmTreatment_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Normalizeall()
     End Sub
     ''' <summary>
@@ -27,7 +31,7 @@ Partial Public Class frmTreatment
     ''' product lists, then reads the setup row for the code scheme. clearMe then resets the entry
     ''' form and shows the grid.
     ''' </summary>
-    Private Sub frmTreatment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmTreatment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cmdClear.BackColor = colors.cmd_clear
         cmdSave.BackColor = colors.cmd_save
         cmdEdit.BackColor = colors.cmd_edit

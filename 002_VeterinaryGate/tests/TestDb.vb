@@ -13,6 +13,10 @@ Module TestDb
     Private WithEvents Closer As New Timer With {.Interval = 50}
 
     Public Function Fresh() As String
+        ' A main window closed by the last test asked the message loop to end (Application.Exit); that
+        ' request is taken here, or the next message box would take it, close at once and leave every
+        ' later form disabled.
+        Application.DoEvents()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "vgtest" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "VetGate08.mdb")
