@@ -570,9 +570,9 @@ Module RMadule
         VACCINATION_LIST_Vaccination = Vaccination_Vaccination
         ANIMAL_LAB_TEST = LabTest
         BY_LABTEST = GrLabTest
+        BY_Insurance = GRPatientGroups
         ' No older name picks these report classes; they take the next free values.
         INVOICE_BRITISH = LabTest + 1
-        BY_Insurance
         PRFIT_LOSS_DTEAL
         Invoice_patient
     End Enum

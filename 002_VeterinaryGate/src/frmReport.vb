@@ -562,8 +562,7 @@ Public Class frmReport
         End Select
         If Gd_Report = ReportsType.Expenses Then
 
-            ' Employee is passed only for this report type, which is not one of the cases in the
-            ' Select above.
+            ' Employee is passed only for this report type.
             crpt.SetParameterValue("Employee", Employee)
         End If
         ' The selection formula comes from the shared Gs_SelectionFormula that the caller filled

@@ -29,6 +29,9 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
+        ' An earlier test's Main.Close (Application.Exit) leaves a quit pending that would end the
+        ' next message box at once; this takes it.
+        Application.DoEvents()
         Closer.Start()
         Return file
     End Function
@@ -41,6 +44,11 @@ Module TestDb
                 frm.Close()
             End If
         Next
+    End Sub
+
+    ' A click on a label or other control that has no PerformClick, as the mouse gives it.
+    Public Sub Click(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
     End Sub
 
     Public Function Scalar(ByVal sql As String) As Object

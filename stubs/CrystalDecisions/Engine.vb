@@ -21,14 +21,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Parameters(name) = value
         End Sub
 
-        ''' <summary>Takes a DataSet (all its tables) or a single DataTable.</summary>
-        Public Sub SetDataSource(ByVal source As Object)
+        Public Sub SetDataSource(ByVal source As DataSet)
             Data.Clear()
-            If TypeOf source Is DataSet Then
-                Data.AddRange(CType(source, DataSet).Tables.Cast(Of DataTable)())
-            Else
-                Data.Add(CType(source, DataTable))
-            End If
+            Data.AddRange(source.Tables.Cast(Of DataTable)())
         End Sub
 
         ''' <summary>The same subreport object comes back for the same name.</summary>
@@ -48,7 +43,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     Public Class Section
-        Public Property Name As String
     End Class
 
     Public Class Database
