@@ -571,10 +571,10 @@ Module RMadule
         ANIMAL_LAB_TEST = LabTest
         BY_LABTEST = GrLabTest
         BY_Insurance = GRPatientGroups
+        Invoice_patient = invoices_patient
         ' No older name picks these report classes; they take the next free values.
         INVOICE_BRITISH = LabTest + 1
         PRFIT_LOSS_DTEAL
-        Invoice_patient
     End Enum
 
 

@@ -280,9 +280,9 @@ Public Class frmReport
             Case ReportsType.INV_ByPROV
                 crpt = New crptinvoice_provider
                 myText = "Invoices By Provider"
-            Case ReportsType.Invoices_patient
+            Case ReportsType.invoices_pet
                 crpt = New Crptinvoices_pet
-                myText = "Invoices By Provider"
+                myText = "Invoices By Animal"
                 '''products by retail price
             Case ReportsType.PRODRETAILL
                 crpt = New CrptProdRetailPrice()

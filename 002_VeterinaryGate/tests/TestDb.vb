@@ -33,9 +33,6 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
-        ' An earlier test's Main.Close (Application.Exit) leaves a quit pending that would end the
-        ' next message box at once; this takes it.
-        Application.DoEvents()
         Closer.Start()
         Return file
     End Function
