@@ -46,7 +46,7 @@ Partial Class frmPatFile
     Friend WithEvents Label15 As System.Windows.Forms.Label
     Friend WithEvents txtMI As System.Windows.Forms.TextBox
     Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents pbPatient As System.Windows.Forms.PictureBox
+    Friend WithEvents pbPatient As PhotoBox
     Friend WithEvents cmdUpload As System.Windows.Forms.Button
     Friend WithEvents cmdClearPh As System.Windows.Forms.Button
     Friend WithEvents cmbGenitic As System.Windows.Forms.ComboBox

@@ -12,7 +12,8 @@ Partial Public Class frmPatFile
         Dim i1 As String
         Try
             Path = ""
-            ImagePath = ofdPatientPhoto.FileName
+            ' Paths are split at "\" below, so the dialog's "/" are turned into "\" first.
+            ImagePath = Replace(ofdPatientPhoto.FileName, "/", "\")
             ' FileName stays empty when the dialog is cancelled, so this exit is what handles
             ' Cancel, since the ShowDialog result is never checked.
             If ImagePath = "" Then Exit Sub
@@ -23,7 +24,7 @@ Partial Public Class frmPatFile
             ' When the database is not in the default folder under the application directory, the
             ' image folder is found relative to the database file instead.
             If appPath <> AppDomain.CurrentDomain.BaseDirectory & "database\VetGate08.mdb" Then
-                X = Split(appPath, "\")
+                X = Split(Replace(appPath, "/", "\"), "\")
                 ' Dropping the last two segments keeps the folder above the one that holds the
                 ' database. For "D:\Clinic\db\Vet.mdb" the loop takes "D:" and "Clinic", giving
                 ' "D:\Clinic\Images\PatPhoto\rex.jpg".

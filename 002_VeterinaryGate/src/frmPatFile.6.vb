@@ -396,7 +396,7 @@ Partial Public Class frmPatFile
 
         ds1 = New DataSet
         ds1.Tables.Add(dt1)
-        ds1.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory & "\database\DSphoto.xsd")
+        ds1.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory & "\Database\DSphoto.xsd")
         Me.Cursor = Cursors.WaitCursor
 
 

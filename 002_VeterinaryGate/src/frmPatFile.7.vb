@@ -210,16 +210,18 @@ Partial Public Class frmPatFile
                     If Pet_Owner_Sp = 0 Then
                         ' Pet_Owner_SP 0 marks a person; the search box gets only the first name
                         ' (cell 5) and the last name goes into its own enabled field.
+                        ' Read before the search box is set: its TextChanged searches again and
+                        ' refills this grid.
+                        PatLastName.Text = IIf(IsDBNull(.Rows.Item(I).Cells(7).Value.ToString), "", .Rows.Item(I).Cells(7).Value.ToString)
                         txtSePatient.Text = .Rows.Item(I).Cells(5).Value.ToString
                         cmbSePatient.SelectedIndex = 0
-                        PatLastName.Text = IIf(IsDBNull(.Rows.Item(I).Cells(7).Value.ToString), "", .Rows.Item(I).Cells(7).Value.ToString)
                         PatLastName.Enabled = True
                     Else
                         ' A company owner's display name (cell 1) is its first name alone, so the
                         ' last-name field is disabled.
+                        PatLastName.Text = IIf(IsDBNull(.Rows.Item(I).Cells(7).Value.ToString), "", .Rows.Item(I).Cells(7).Value.ToString)
                         txtSePatient.Text = .Rows.Item(I).Cells(1).Value.ToString
                         cmbSePatient.SelectedIndex = 1
-                        PatLastName.Text = IIf(IsDBNull(.Rows.Item(I).Cells(7).Value.ToString), "", .Rows.Item(I).Cells(7).Value.ToString)
                         PatLastName.Enabled = False
                     End If
                 Else
@@ -397,6 +399,7 @@ Partial Public Class frmPatFile
         cmdClosePets.Visible = False
         LblPets.Visible = False
         CmdAddPet.Text = "Add Animal"
+        cmdPriPatient.Text = "Print Owner"
         ClearPet()
         clbDisease.Enabled = False
         dtpBirth.Enabled = False
@@ -432,5 +435,8 @@ Partial Public Class frmPatFile
 
         ImagePath = CStr(0)
         imgname = ""
+        ' Save copies the dialog's file to ImagePath, so a photo picked for the last animal must
+        ' not be taken again for the next.
+        ofdPatientPhoto.FileName = ""
     End Sub
 End Class

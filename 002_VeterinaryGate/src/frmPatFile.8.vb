@@ -370,4 +370,127 @@ Partial Public Class frmPatFile
         Panel1.Visible = True
         TextBox2.Text = ""
     End Sub
+
+    ''' <summary>
+    ''' Lists the animals of the owner on screen. Label32 reading "Animal" turns the search and the
+    ''' printing to animals, and ChkPets lets the search look through all animals.
+    ''' </summary>
+    Private Sub CmdPets_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdPets.Click
+        Label32.Text = "Animal"
+        ' The owner's name left in the search box would filter the list by SEPetId. In animal
+        ' mode clearing it keeps patientId.
+        txtSePatient.Text = ""
+        PatLastName.Visible = False
+        ChkPets.Visible = True
+        ClearPet()
+        clbDisease.Enabled = False
+        dtpBirth.Enabled = False
+        cmdPriList.Enabled = True
+        cmdPriPatient.Enabled = False
+        ' First = 1 lists them whatever their birth date.
+        ViewPets(1)
+        LoadCmbGroupBy(1)
+    End Sub
+
+    ''' <summary>
+    ''' With an owner on screen the first click opens the animal fields for a new animal with the
+    ''' next file number, and the next click stores it for that owner. After an animal is picked in
+    ''' the animal list the button reads "Edit Animal" and stores the changes to that animal.
+    ''' </summary>
+    Private Sub CmdAddPet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdAddPet.Click
+        Dim EditPet As Boolean = (CmdAddPet.Text = "Edit Animal")
+        ' A new owner's first animal is saved with the owner by cmdSave.
+        If patientId = 0 And Not EditPet Then Exit Sub
+        If Not IIf(EditPet, AR_Edit, AR_Add) Then Exit Sub
+        If Not GroupBox1.Enabled Then
+            ClearPet()
+            GroupBox1.Enabled = True
+            clbDisease.Enabled = True
+            dtpBirth.Enabled = True
+            txtFile.Enabled = (Gd_Patient_File_No = FileNoType.FileNoManual)
+            txtFile.Text = Gfn_GenerateFileNo("Pet_Details", "Pet_File", Gd_Patient_File_No, Gs_Patient_File_Prefix)
+            CmdAddPet.Text = "Save Animal"
+            TXTPetName.Focus()
+            Exit Sub
+        End If
+        ' The same fields are required as on Save.
+        If txtFile.Text = "" Then
+            Err.SetError(txtFile, "Cannot leave this Field blank")
+            Exit Sub
+        ElseIf TXTPetName.Text = "" Then
+            Err.SetError(TXTPetName, "Cannot leave this Field blank")
+            Exit Sub
+        ElseIf CmbPetType.SelectedIndex = 0 Then
+            Err.SetError(CmbPetType, "Cannot leave this Field blank")
+            Exit Sub
+        ElseIf cmbDoctor.SelectedIndex = 0 Then
+            Err.SetError(cmbDoctor, "Cannot leave this Field blank")
+            Exit Sub
+        ElseIf clbDisease.CheckedItems.Count = 0 Then
+            Err.SetError(Label23, "Please check one at least")
+            Exit Sub
+        End If
+        Err.Clear()
+        State()
+        cmd.CommandText = "select count(*) from Pet_Details where Pet_File = ? and Pet_ID <> ?"
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("?", Trim(txtFile.Text))
+        cmd.Parameters.AddWithValue("?", IIf(EditPet, PetId, 0))
+        If CInt(cmd.ExecuteScalar) > 0 Then
+            cmd.Parameters.Clear()
+            MsgBox("The Animal File # already exists", MsgBoxStyle.Information, msgTitle)
+            txtFile.Focus()
+            Exit Sub
+        End If
+        ' A photo picked by Upload is copied to the place cmdUpload worked out, as on Save.
+        If ofdPatientPhoto.FileName <> "" And pbPatient.ImageLocation = ofdPatientPhoto.FileName Then
+            System.IO.Directory.CreateDirectory(ImagePath.Substring(0, ImagePath.LastIndexOf("\")))
+            System.IO.File.Copy(ofdPatientPhoto.FileName, ImagePath, True)
+        End If
+        ' Pet_Disease is written as on Save: "0," when the first item is checked.
+        Dim Pet_Disease As String = ""
+        If clbDisease.GetItemChecked(0) Then
+            Pet_Disease = "0,"
+        Else
+            For I = 0 To clbDisease.CheckedItems.Count - 1
+                Pet_Disease &= GetItemData(clbDisease, clbDisease.Items.IndexOf(clbDisease.CheckedItems(I))) & ","
+            Next
+        End If
+        Dim Cols As String = "Pet_Name,Pet_Number,Pet_Ins_Co,Pet_Ins_Number,Pet_Provider,Pet_Doctor,Pet_File,Pet_Disease,Type_Id,Pet_Breed,Pet_Sex,Pet_SilcScreen,Pet_Iamage,Pet_DBO,Pet_Sex_Status"
+        ' An edited animal keeps its owner; a new one goes to the owner on screen.
+        If EditPet Then
+            cmd.CommandText = "update Pet_Details set " & Replace(Cols, ",", "=?,") & "=? where Pet_ID=?"
+        Else
+            cmd.CommandText = "insert into Pet_Details(" & Cols & ",Pet_Owner_Id)values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
+        End If
+        cmd.Parameters.Clear()
+        For Each Value As Object In New Object() {Trim(TXTPetName.Text), Trim(TXTPetNumber.Text), GetItemData(cmbInsurance), Trim(txtInsurance.Text), GetItemData(cmbGroup), _
+                GetItemData(cmbDoctor), Trim(txtFile.Text), Pet_Disease, GetItemData(CmbPetType), GetItemData(cmbGenitic), GetItemData(CmbPetSex), TxtSilcScreen.Text, _
+                ImagePath, Format(dtpBirth.Value, LocalFormat), GetItemData(CmbSexStatus), IIf(EditPet, PetId, patientId)}
+            cmd.Parameters.AddWithValue("?", Value)
+        Next
+        cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
+        If Not EditPet Then
+            cmd.CommandText = "Select Max(Pet_ID) from Pet_Details"
+            PetId = CInt(cmd.ExecuteScalar)
+        End If
+        ' The condition rows are keyed by the animal's id, as on Save.
+        cmd.CommandText = "delete from patient_diseases where patientid = ?"
+        cmd.Parameters.AddWithValue("?", PetId)
+        cmd.ExecuteNonQuery()
+        cmd.CommandText = "insert into patient_diseases (patientid,diseaseid) values(?,?)"
+        For I = 0 To clbDisease.CheckedItems.Count - 1
+            cmd.Parameters.Clear()
+            cmd.Parameters.AddWithValue("?", PetId)
+            cmd.Parameters.AddWithValue("?", GetItemData(clbDisease, clbDisease.Items.IndexOf(clbDisease.CheckedItems(I))))
+            cmd.ExecuteNonQuery()
+        Next
+        cmd.Parameters.Clear()
+        MsgBox(IIf(EditPet, msgEdited, msgSuccess), , msgTitle)
+        ' Back to the owner's animal list, with the fields closed until the next click.
+        GroupBox1.Enabled = False
+        CmdAddPet.Text = "Add Animal"
+        CmdPets_Click(sender, e)
+    End Sub
 End Class

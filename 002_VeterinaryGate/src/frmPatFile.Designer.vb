@@ -161,7 +161,7 @@ Partial Class frmPatFile
         Me.Err = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.txtNotes = New System.Windows.Forms.TextBox()
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
-        Me.pbPatient = New System.Windows.Forms.PictureBox()
+        Me.pbPatient = New PhotoBox()
         Me.GroupBox4 = New System.Windows.Forms.GroupBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.Label50 = New System.Windows.Forms.Label()
@@ -1853,6 +1853,7 @@ Partial Class frmPatFile
         '
         'gridPatient
         '
+        Me.gridPatient.AllowUserToAddRows = False
         Me.gridPatient.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.gridPatient.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.gridPatient.Location = New System.Drawing.Point(4, 531)
