@@ -39,6 +39,7 @@ Module MRights
         emp_Invoices = Dr.Item("emp_Invoices")
         emp_expenses = Dr.Item("emp_expenses")
         emp_ProfitLoss = Dr.Item("emp_ProfitLoss")
+        Emp_FollowUpCalls = Dr.Item("Emp_FollowUpCalls")
         All_Doctors = Dr.Item("All_Doctors")
         emp_Search = Dr.Item("emp_Search")
         emp_delete = Dr.Item("emp_delete")

@@ -134,8 +134,8 @@ Public Class frmnewPatPhoto
             ' Drops the last two parts of the database path to get the folder above the database
             ' folder. For example, "D:\Clinic\database\VetGate08.mdb" splits into 4 parts, the
             ' loop keeps parts 0 and 1, and pathpat becomes "D:\Clinic\". An empty part, as from a
-            ' leading "\\", adds a lone backslash.
-            appnome = Split(appPath, "\")
+            ' leading "\\", adds a lone backslash. A "/" (as in paths under Mono) splits like "\".
+            appnome = Split(Replace(appPath, "/", "\"), "\")
             Dim pathnome As String = ""
             ' The loop reuses the field i. ClearME below calls ClearList, which sets it back to 0
             ' before any image index is taken.
@@ -285,9 +285,9 @@ Public Class frmnewPatPhoto
             ' If the folder is missing, GetFiles throws and the Catch below still deletes the
             ' record. If the folder holds files, the record is kept and the folder is opened
             ' instead.
-            If System.IO.Directory.GetFiles("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text).Length = 0 Then
+            If System.IO.Directory.GetFiles(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text).Length = 0 Then
 
-                System.IO.Directory.Delete("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
+                System.IO.Directory.Delete(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
                 State()
                 Sql = "delete from Rxphotos where rxid=" & rxid
                 cmd.CommandText = Sql
@@ -298,7 +298,7 @@ Public Class frmnewPatPhoto
                 ClearList()
             Else
                 MsgBox("can not delete this folder,must empty the folder", , msgTitle)
-                Process.Start("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
+                Process.Start(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
             End If
         Catch ex As Exception
             ' Any error in the folder step ends up here, including a missing folder, and the row
@@ -364,9 +364,9 @@ Public Class frmnewPatPhoto
                     Else
 
                         ' The folder name wraps the doctor id in single quotes, as in
-                        ' c:\VetGateImages\'7'\Rex. cmdDelete and Button1 build the same form.
-                        If System.IO.Directory.Exists("c:\VetGateImages\'" & doctorid & "'\" & cmbPatient.Text) = False Then
-                            System.IO.Directory.CreateDirectory("c:\VetGateImages\'" & doctorid & "'\" & cmbPatient.Text)
+                        ' VetGateImages\'7'\Rex under pathpat. cmdDelete and Button1 build the same form.
+                        If System.IO.Directory.Exists(pathpat & "VetGateImages\'" & doctorid & "'\" & cmbPatient.Text) = False Then
+                            System.IO.Directory.CreateDirectory(pathpat & "VetGateImages\'" & doctorid & "'\" & cmbPatient.Text)
                         End If
 
                         ' allPathPhot is a comma list, so a path that contains a comma is split
@@ -383,8 +383,8 @@ Public Class frmnewPatPhoto
                                 ' gives "\dog.jpg", which is appended to the doctor and pet
                                 ' folder. File.Copy does not overwrite, so a file already in the
                                 ' folder throws, is skipped and is left out of allpath.
-                                System.IO.File.Copy(s, "c:\VetGateImages\'" & doctorid & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\")))
-                                secondpath = "c:\VetGateImages\'" & doctorid & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\"))
+                                System.IO.File.Copy(s, pathpat & "VetGateImages\'" & doctorid & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\")))
+                                secondpath = pathpat & "VetGateImages\'" & doctorid & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\"))
                                 s = secondpath
                                 If allpath = "" Then
                                     allpath = s
@@ -405,7 +405,7 @@ Public Class frmnewPatPhoto
                         cmd.CommandText = "insert into Rxphotos(patientId,Photo_dt,Notes,photopath,doctorid,PetID)values('" & patientids & "','" & Format(dtpDate.Value, LocalFormat) & "',?,?,'" & GetItemData(cmbdoctor) & "','" & GetItemData(cmbPatient) & "')"
                         cmd.Parameters.Clear()
                         cmd.Parameters.AddWithValue("@Notes", Trim(txtNotes.Text))
-                        cmd.Parameters.AddWithValue("@photopath", "c:\VetGateImages\" & doctorid & "\" & cmbPatient.Text)
+                        cmd.Parameters.AddWithValue("@photopath", pathpat & "VetGateImages\" & doctorid & "\" & cmbPatient.Text)
                         Try
                             cmd.ExecuteNonQuery()
                         Finally
@@ -457,8 +457,8 @@ Public Class frmnewPatPhoto
                 Else
                     Err.Clear()
 
-                    If System.IO.Directory.Exists("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\'" & cmbPatient.Text) = False Then
-                        System.IO.Directory.CreateDirectory("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
+                    If System.IO.Directory.Exists(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\'" & cmbPatient.Text) = False Then
+                        System.IO.Directory.CreateDirectory(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
                     End If
                     Dim ar As Object = Split(allPathPhot, ",")
                     Dim allpath As String = ""
@@ -467,8 +467,8 @@ Public Class frmnewPatPhoto
                         Dim secondpath As String
 
                         Try
-                            System.IO.File.Copy(s, "c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\")))
-                            secondpath = "c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\"))
+                            System.IO.File.Copy(s, pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\")))
+                            secondpath = pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text & s.Substring(s.LastIndexOf("\"))
                             s = secondpath
                             If allpath = "" Then
                                 allpath = s
@@ -486,7 +486,7 @@ Public Class frmnewPatPhoto
                     cmd.CommandText = Sql
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@Notes", Trim(txtNotes.Text))
-                    cmd.Parameters.AddWithValue("@photopath", "c:\VetGateImages\" & doctorid & "\" & cmbPatient.Text)
+                    cmd.Parameters.AddWithValue("@photopath", pathpat & "VetGateImages\" & doctorid & "\" & cmbPatient.Text)
                     Try
                         cmd.ExecuteNonQuery()
                     Finally
@@ -535,7 +535,7 @@ Public Class frmnewPatPhoto
                 Try
 
 
-                    Process.Start("c:\VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
+                    Process.Start(pathpat & "VetGateImages\'" & GetItemData(cmbdoctor) & "'\" & cmbPatient.Text)
                 Catch ex As Exception
                     MsgBox("Cannot found Images Path.", MsgBoxStyle.Critical, Clinic)
                 End Try
@@ -742,7 +742,8 @@ Public Class frmnewPatPhoto
             op.Title = "Select Image Files"
             If op.ShowDialog = DialogResult.OK Then
                 For Each filePath As String In op.FileNames
-
+                    ' The lines below split the path at "\"; under Mono the dialog gives "/".
+                    filePath = Replace(filePath, "/", "\")
                     imgName = ""
                     imgName = filePath.Substring(filePath.LastIndexOf("\"))
                     If allPathPhot = "" Then
@@ -828,6 +829,8 @@ Public Class frmnewPatPhoto
                 If MsgBox("Are you sure to Delete Selected Image(s) ?", MsgBoxStyle.YesNo, msgTitle) = MsgBoxResult.Yes Then
                     For Each litm As ListViewItem In lvImgs.SelectedItems
                         lvImgs.Items.Remove(litm)
+                        ' Save copies every path in allPathPhot, so the removed picture leaves it too.
+                        allPathPhot = Replace("," & allPathPhot & ",", "," & imagecoll(Split(litm.Text, vbCrLf)(0)) & ",", ",").Trim(","c)
                     Next
                 End If
             Else

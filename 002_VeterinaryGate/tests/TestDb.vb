@@ -8,11 +8,16 @@ Imports System.IO
 ''' </summary>
 Module TestDb
     Public Messages As New List(Of String)
+    ' True when a test answers the program's questions with Yes (the box's accept button).
+    Public Answer As Boolean
     ' The program's own form instances (Main, frmBackup, ...), as its code names them.
     Public ReadOnly Forms As VeterinaryGate.My.MyProject.MyForms = VeterinaryGate.My.MyProject.Forms
     Private WithEvents Closer As New Timer With {.Interval = 50}
 
     Public Function Fresh() As String
+        ' Closing the last test's main window quits the application; this takes that quit message,
+        ' which would otherwise end the next dialog as soon as it opens.
+        Application.DoEvents()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "vgtest" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "VetGate08.mdb")
@@ -29,6 +34,7 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
+        Answer = False
         Closer.Start()
         Return file
     End Function
@@ -38,7 +44,7 @@ Module TestDb
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
             If frm.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
-                frm.Close()
+                If Answer Then frm.AcceptButton.PerformClick() Else frm.Close()
             End If
         Next
     End Sub

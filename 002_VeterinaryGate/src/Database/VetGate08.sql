@@ -32,7 +32,8 @@ CREATE TABLE emp (
   emp_Appointment YESNO, emp_Invoices YESNO, emp_expenses YESNO, emp_ProfitLoss YESNO,
   All_Doctors TEXT COLLATE NOCASE,
   emp_Search YESNO, emp_delete YESNO, emp_All YESNO,
-  Right_Add YESNO, Right_Edit YESNO, Right_Search YESNO, Right_Delete YESNO
+  Right_Add YESNO, Right_Edit YESNO, Right_Search YESNO, Right_Delete YESNO,
+  Emp_FollowUpCalls YESNO
 );
 
 -- Discount allowed to a doctor on invoices; no row means no discount.
@@ -500,7 +501,7 @@ INSERT INTO EMPLOYEES (empId, emp_firstname, emp_lastname, emp_designation, emp_
   Emp_StartDay, emp_username, emp_password)
 VALUES (1, 'Admin', 'Doctor', 1, 1, 'DVM', '', '08:00', '20:00', 3, '13:00', '13:30', 0, 'admin', 'admin');
 
-INSERT INTO emp VALUES (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, '1', 1, 1, 1, 1, 1, 1, 1);
+INSERT INTO emp VALUES (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, '1', 1, 1, 1, 1, 1, 1, 1, 1);
 
 INSERT INTO Setup VALUES (3, 'P', 3, 'INV', 3, 'T', 0, 0, 0, 0, '0');
 
