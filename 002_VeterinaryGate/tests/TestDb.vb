@@ -8,6 +8,8 @@ Imports System.IO
 ''' </summary>
 Module TestDb
     Public Messages As New List(Of String)
+    ' True when a test answers the program's questions with Yes (the box's accept button).
+    Public Answer As Boolean
     ' The program's own form instances (Main, frmBackup, ...), as its code names them.
     Public ReadOnly Forms As VeterinaryGate.My.MyProject.MyForms = VeterinaryGate.My.MyProject.Forms
     Private WithEvents Closer As New Timer With {.Interval = 50}
@@ -33,6 +35,7 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
+        Answer = False
         Closer.Start()
         Return file
     End Function
@@ -42,7 +45,7 @@ Module TestDb
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
             If frm.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
-                frm.Close()
+                If Answer Then frm.AcceptButton.PerformClick() Else frm.Close()
             End If
         Next
     End Sub
