@@ -63,7 +63,7 @@ Partial Public Class FrmAPP_Info
     Private Sub FrmAPP_Info_Deactivate(sender As Object, e As System.EventArgs)
         Me.TopMost = True
     End Sub
-    Private Sub APP_Info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub APP_Info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         reg.Checked = True
         LOADING = True
         Me.MdiParent = Main

@@ -7,8 +7,8 @@ Partial Public Class frmApp
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Right button only resets cell merging; any other button opens the appointment form for the
-    ''' cell at MoveRow/MoveCol, prefilled from that cell and its time row.
+    ''' Right button resets cell merging and shows the grid's menu; any other button opens the
+    ''' appointment form for the cell at MoveRow/MoveCol, prefilled from that cell and its time row.
     ''' </summary>
     Private Sub grd_Apps_MouseUpEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_MouseUpEvent) Handles grd_Apps.MouseUpEvent
         Dim TempCol As Short
@@ -29,11 +29,12 @@ Partial Public Class frmApp
         Dim X As Object
         If e.button = 2 Then
             grd_Apps.MergeCells = 3
+            AppMenu.Show(grd_Apps, grd_Apps.PointToClient(Cursor.Position))
         Else
             With grd_Apps
                 .MergeCells = 3
                 ' Break and DayOff cells never open the form.
-                If .Text = "Break" Or .Text = "DayOff" Then Exit Sub
+                If .Text = "Break" Or .Text = "Weekend" Then Exit Sub
             End With
 
             If cmbDoctor.SelectedIndex = 0 Then

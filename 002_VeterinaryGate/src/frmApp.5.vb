@@ -52,12 +52,29 @@ Partial Public Class frmApp
         Cursor = Cursors.Default
 
     End Sub
-    Private Sub NewAppointmentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ' The grid's right-click menu. New and Edit open the cell as a left click does; Delete removes
+    ' the appointment that the cell opens.
+    Friend AppMenu As New ContextMenuStrip
+    Friend WithEvents NewAppointmentToolStripMenuItem As ToolStripItem = AppMenu.Items.Add("New Appointment")
+    Friend WithEvents EditToolStripMenuItem As ToolStripItem = AppMenu.Items.Add("Edit")
+    Friend WithEvents DeleteToolStripMenuItem As ToolStripItem = AppMenu.Items.Add("Delete")
+    Private Sub NewAppointmentToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewAppointmentToolStripMenuItem.Click
+        grd_Apps_MouseUpEvent(grd_Apps, New AxMSFlexGridLib.DMSFlexGridEvents_MouseUpEvent(1))
     End Sub
-    Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.Click
+        grd_Apps_MouseUpEvent(grd_Apps, New AxMSFlexGridLib.DMSFlexGridEvents_MouseUpEvent(1))
     End Sub
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
+        grd_Apps_MouseUpEvent(grd_Apps, New AxMSFlexGridLib.DMSFlexGridEvents_MouseUpEvent(1))
+        If FrmAPP_Info.ISEDIT AndAlso MsgBox(msgDeleteCo, MsgBoxStyle.YesNo, Clinic) = MsgBoxResult.Yes Then
+            State()
+            cmd.CommandText = "delete from appointments where appId=?"
+            cmd.Parameters.AddWithValue("@appId", FrmAPP_Info.AppID)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+        End If
+        FrmAPP_Info.Close()
+        LoadTime()
     End Sub
     Private Sub TMRAPPRefresh_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMRAPPRefresh.Tick
         Lsub_Refresh()

@@ -505,7 +505,7 @@ INSERT INTO emp VALUES (1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1, '1', 
 INSERT INTO Setup VALUES (3, 'P', 3, 'INV', 3, 'T', 0, 0, 0, 0, '0');
 
 INSERT INTO App_Status (StatusId, Status, Color) VALUES
-  (1, 'Booked', -7876870), (2, 'Waiting', -989556), (3, 'Cancelled', -1015680);
+  (1, 'Booked', -7876870), (2, 'Waiting', -5247250), (3, 'Cancelled', -1015680);
 
 INSERT INTO TITLES (Title) VALUES ('Mr'), ('Mrs'), ('Ms'), ('Dr');
 INSERT INTO sex (sexid, sex) VALUES (1, 'Male'), (2, 'Female');
