@@ -136,7 +136,7 @@ Partial Public Class PatientPrescription
             ds.Tables.Add(dt)
             ' The schema is written before returning. If the database folder cannot be written,
             ' the exception discards the image already read and Nothing is returned.
-            ds.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory & "\database\DSphoto.xsd")
+            ds.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory & "\Database\DSphoto.xsd")
             Return ds
 
         Catch ex As Exception

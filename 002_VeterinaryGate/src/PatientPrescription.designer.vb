@@ -312,6 +312,7 @@ Partial Class PatientPrescription
         '
         'gridseprod
         '
+        Me.gridseprod.AllowUserToAddRows = False
         Me.gridseprod.AllowUserToResizeRows = False
         Me.gridseprod.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.gridseprod.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize

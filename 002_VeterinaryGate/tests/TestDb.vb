@@ -8,6 +8,8 @@ Imports System.IO
 ''' </summary>
 Module TestDb
     Public Messages As New List(Of String)
+    ' The button a question box gets (Yes for a delete); None closes it as the close box does.
+    Public Answer As DialogResult
     ' The program's own form instances (Main, frmBackup, ...), as its code names them.
     Public ReadOnly Forms As VeterinaryGate.My.MyProject.MyForms = VeterinaryGate.My.MyProject.Forms
     Private WithEvents Closer As New Timer With {.Interval = 50}
@@ -29,6 +31,7 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
+        Answer = DialogResult.None
         Closer.Start()
         Return file
     End Function
@@ -38,7 +41,7 @@ Module TestDb
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
             If frm.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
-                frm.Close()
+                If Answer = DialogResult.None Then frm.Close() Else frm.DialogResult = Answer
             End If
         Next
     End Sub
