@@ -65,6 +65,6 @@ Public Class DatabaseTests
         Assert.Equal({#3/9/2024#, #10/1/2024#}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r(2))))
         Assert.Equal("Jo K Smith", dt.Rows(0)("Owner"))
         Assert.Equal("Admin Doctor", dt.Rows(0)("Doctor"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 End Class

@@ -57,10 +57,10 @@ Public Class FollowUpPhotoTests
 
         f.Dtdate.Value = Date.Today.AddDays(1)
         ClickRow(f, f.gridfollowup, 0)
-        TestDb.Answer = True
+        TestDb.Answer = DialogResult.Yes
         f.cmddelete.PerformClick()
         Assert.Equal(0L, Scalar("select count(*) from followup_call"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -75,7 +75,7 @@ Public Class FollowUpPhotoTests
         f.cmdsave.PerformClick()
         Assert.Contains("Cannot enter date befor today", Messages)
         Assert.Equal(0L, Scalar("select count(*) from followup_call"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     ' The database in <dir>\Database as the program keeps it, so the photo folder is
@@ -148,7 +148,7 @@ Public Class FollowUpPhotoTests
         f.cmdDelete.PerformClick()
         Assert.Equal(0L, Scalar("select count(*) from Rxphotos"))
         Assert.False(Directory.Exists(Folder(dir)))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -157,7 +157,7 @@ Public Class FollowUpPhotoTests
         Dim f As frmnewPatPhoto = OpenPhotos(dir)
         Import(f, dir, "a.png", "b.png")
         f.lvImgs.Items(1).Selected = True
-        TestDb.Answer = True
+        TestDb.Answer = DialogResult.Yes
         f.cmdClearList.PerformClick()
         Assert.Equal(1, f.lvImgs.Items.Count)
         f.cmdSave.PerformClick()
@@ -168,6 +168,6 @@ Public Class FollowUpPhotoTests
         f.cmdEdit.PerformClick()
         Assert.Equal({"a.png", "b.png"}, FilesIn(dir))
         Assert.Equal(1L, Scalar("select count(*) from Rxphotos"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 End Class

@@ -52,7 +52,7 @@ Public Class PatFileTests
         f.CmdAddPet.PerformClick()
         Assert.Equal("MAX 1", Scalar("select Pet_Name || ' ' || Pet_Owner_Id from Pet_Details where Pet_File = '" & file & "'"))
         Assert.Equal(2L, Scalar("select count(*) from Pet_Details"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -66,7 +66,7 @@ Public Class PatFileTests
         Forms.frmGroups.Close()
         Assert.Equal(FormWindowState.Normal, f.WindowState)
         Assert.Contains("SHELTER", f.cmbGroup.Items.Cast(Of Object).Select(Function(i) i.ToString))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -86,6 +86,6 @@ Public Class PatFileTests
         Application.DoEvents()
         Assert.Contains(Messages, Function(m) m.StartsWith("Only 10 Records"))
         Assert.Equal(10L, Scalar("select count(*) from PATIENT_DETAILS"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 End Class

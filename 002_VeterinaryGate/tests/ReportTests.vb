@@ -45,6 +45,6 @@ Public Class ReportTests
         Forms.frmApp.btn2.PerformClick()
         Assert.Equal("Report: crptGRDoctorApp.rpt", Forms.frmReport.rptViewer.ShownLines(0))
         Assert.Contains("Parameter DateTo = " & Convert.ToString(Forms.frmApp.DtTo.Value), Forms.frmReport.rptViewer.ShownLines)
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 End Class

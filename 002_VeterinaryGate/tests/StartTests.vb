@@ -22,7 +22,7 @@ Public Class StartTests
         Assert.True(emp_patFile)
         Assert.Equal("1", allEmp)
         Assert.True(Forms.Main.Visible)
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>

@@ -8,17 +8,13 @@ Imports System.IO
 ''' </summary>
 Module TestDb
     Public Messages As New List(Of String)
-    ' True when a test answers the program's questions with Yes (the box's accept button).
-    Public Answer As Boolean
+    ' The button a question box gets (Yes for a delete); None closes it as the close box does.
+    Public Answer As DialogResult
     ' The program's own form instances (Main, frmBackup, ...), as its code names them.
     Public ReadOnly Forms As VeterinaryGate.My.MyProject.MyForms = VeterinaryGate.My.MyProject.Forms
     Private WithEvents Closer As New Timer With {.Interval = 50}
 
     Public Function Fresh() As String
-        ' A main window closed by the last test asked the message loop to end (Application.Exit); that
-        ' request is taken here, or the next message box would take it, close at once and leave every
-        ' later form disabled.
-        Application.DoEvents()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "vgtest" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "VetGate08.mdb")
@@ -35,17 +31,25 @@ Module TestDb
         GetRights()
         AvailableDoc()
         Messages.Clear()
-        Answer = False
+        Answer = DialogResult.None
         Closer.Start()
         Return file
     End Function
+
+    ' The end of a test: the forms it opened are closed and the main window is put away. Closing
+    ' the main window would end the application (Main_FormClosed), and with it every later test.
+    Public Sub CloseMain()
+        closeall()
+        ReportState()
+        Forms.Main.Hide()
+    End Sub
 
     ' Each message box that opens is noted and closed.
     Private Sub Closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Closer.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray
             If frm.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
-                If Answer Then frm.AcceptButton.PerformClick() Else frm.Close()
+                If Answer = DialogResult.None Then frm.Close() Else frm.DialogResult = Answer
             End If
         Next
     End Sub

@@ -43,7 +43,7 @@ Public Class TreatmentTests
         f.cmdEdit.PerformClick()
         Assert.Contains(msgEdited, Messages)
         Assert.Equal("T5|45.0|30.0|30.0|1", TestDb.Scalar("select Code||'|'||treat_price||'|'||gropPrice||'|'||Grp||'|'||Companies from Treatments where treatId=5"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -69,7 +69,7 @@ Public Class TreatmentTests
         Assert.Equal("Must Be <= 50% ", f.Err.GetError(f.txtInsPercent))
         Assert.Equal("", f.txtInsPercent.Text)
         Assert.Equal(4L, TestDb.Scalar("select count(*) from Treatments"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -88,6 +88,6 @@ Public Class TreatmentTests
         f.txtGroPercent.Text = "25"
         f.cmdSave.PerformClick()
         Assert.Equal("180.0|150.0", TestDb.Scalar("select Ins||'|'||Grp from Treatments where Code='T5'"))
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 End Class

@@ -16,7 +16,7 @@ Public Class UpdateTests
         Forms.Main.mnuUpdates.PerformClick()
         Assert.Equal("Order Now", Forms.UpdateReady.Button1.Text)
         Assert.True(Forms.UpdateReady.Label3.Visible)
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
@@ -46,7 +46,7 @@ Public Class UpdateTests
             IsUpdateP = False
             Net.WebRequest.DefaultWebProxy = oldProxy
             site.Stop()
-            Forms.Main.Close()
+            CloseMain()
         End Try
     End Sub
 
