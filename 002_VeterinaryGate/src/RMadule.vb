@@ -570,11 +570,11 @@ Module RMadule
         VACCINATION_LIST_Vaccination = Vaccination_Vaccination
         ANIMAL_LAB_TEST = LabTest
         BY_LABTEST = GrLabTest
+        Invoice_patient = invoices_patient
         ' No older name picks these report classes; they take the next free values.
         INVOICE_BRITISH = LabTest + 1
         BY_Insurance
         PRFIT_LOSS_DTEAL
-        Invoice_patient
     End Enum
 
 

@@ -234,6 +234,22 @@ Partial Public Class frmInvoice
         Me.txtBalance.Text = Me.TxtBalanceB.Text
     End Sub
 
+    Private Sub LBLCompany_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLCompany.Click
+        ' The company's balance is what it deposited less what it paid on invoices, which are
+        ' kept as negative deposits. With no rows the sum is null and Val shows 0.
+        State()
+        cmd.CommandText = "select sum(Deposit_Amount) from Companies_Deposit where Company_Id=?"
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@CompanyId", GetItemData(Me.cmbGroup))
+        Me.TextBox1.Text = Val(cmd.ExecuteScalar().ToString)
+        cmd.Parameters.Clear()
+        Me.PnlCompany.Visible = True
+    End Sub
+
+    Private Sub Label43_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label43.Click
+        Me.PnlCompany.Visible = False
+    End Sub
+
     Private Sub TxtPpaid_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtPpaid.TextChanged
         Me.TxtPpaid.Text = checkDouble(Me.TxtPpaid.Text)
 
@@ -328,7 +344,7 @@ Partial Public Class frmInvoice
         cmd.CommandText = Sql
         ad.SelectCommand = cmd
         ad.Fill(ds, "Paid")
-        Me.GrdPay.DataSource = ""
+        Me.GrdPay.DataSource = Nothing
 
         Me.GrdPay.DataSource = ds.Tables("Paid")
         Me.GrdPay.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells

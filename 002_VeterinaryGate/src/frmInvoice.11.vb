@@ -104,7 +104,7 @@ Partial Public Class frmInvoice
                 ' The schema file is written under the application's database folder on each
                 ' print. If that folder cannot be written, the logo path fails the same way as a
                 ' missing logo.
-                ds.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory + "\database\DSphoto.xsd")
+                ds.WriteXmlSchema(AppDomain.CurrentDomain.BaseDirectory + "\Database\DSphoto.xsd")
                 Select Case cmdPrintInvo.Text
                     Case "Print Invoice"
                         Me.Cursor = Cursors.WaitCursor

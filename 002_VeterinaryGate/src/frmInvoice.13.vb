@@ -182,6 +182,45 @@ Partial Public Class frmInvoice
         PASESR1()
     End Sub
 
+    Private Sub Txtpatient_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txtpatient.TextChanged
+        PASESR()
+    End Sub
+
+    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
+        PASESR1()
+    End Sub
+
+    Private Sub CmbCharge_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmbCharge.SelectedIndexChanged
+        ' The charge list is reloaded for the chosen kind; the lines already added stay.
+        LoadOthers = 1
+        LoadTreatment(False)
+    End Sub
+
+    Private Sub cmbPatient_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPatient.SelectedIndexChanged
+        ' A saved invoice being shown sets its own doctor and insurance, and index 0 is the
+        ' placeholder, so only a pet the user picks brings what its file holds.
+        If NowView Or cmbPatient.SelectedIndex < 1 Then Exit Sub
+        Dim Doctor, Insurer, Provider As Integer
+        State()
+        cmd.CommandText = "select * from Pet_Details where Pet_ID=?"
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("@PetId", GetItemData(cmbPatient, -1))
+        Dr = cmd.ExecuteReader
+        cmd.Parameters.Clear()
+        Dr.Read()
+        Doctor = IIf(IsDBNull(Dr("Pet_Doctor")), 0, Dr("Pet_Doctor"))
+        Insurer = IIf(IsDBNull(Dr("Pet_Ins_Co")), 0, Dr("Pet_Ins_Co"))
+        Provider = IIf(IsDBNull(Dr("Pet_Provider")), 0, Dr("Pet_Provider"))
+        InsNum = Dr("Pet_Ins_Number").ToString
+        Dr.Close()
+        SelectCombo(cmbDoctor, Doctor, "")
+        ' The doctor handler skipped a doctor chosen before the pet, so it runs again for the
+        ' speciality and the charges.
+        cmbDoctor_SelectedIndexChanged(sender, e)
+        SelectCombo(cmbGroup, Provider, "")
+        SelectCombo(cmbInsurance, Insurer, "")
+    End Sub
+
     Private Sub PASESR()
         Dim N As Boolean = False
         Try
@@ -240,6 +279,46 @@ Partial Public Class frmInvoice
 #End Region
 
 #Region "Record Sliction From Grid"
+    Private Sub grdpatient_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdpatient.CellClick
+        Try
+            Dim i As Integer
+            With grdpatient
+                .ReadOnly = True
+                i = .CurrentCell.RowIndex
+                ' Cell 0 is the owner id and cell 1 the owner name.
+                patientId = .Rows(i).Cells(0).Value
+                Txtpatient.Text = .Rows(i).Cells(1).Value.ToString
+            End With
+            ' Setting the text reran the search and showed the list, so it is hidden afterwards.
+            PnlPatient.Visible = False
+            LoadCombo(cmbPatient, "PET_DETAILS", "select Pet_ID as code,Pet_Name as name from PET_DETAILS where Pet_Doctor in (" & allEmp & ") and Pet_Owner_Id = " & patientId & " order by Pet_Name", "-Select-", 0)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub PictureBox3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox3.Click
+        PnlPatient.Visible = False
+    End Sub
+
+    Private Sub GrdSePatient_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GrdSePatient.CellClick
+        Try
+            Dim i As Integer
+            With GrdSePatient
+                .ReadOnly = True
+                i = .CurrentCell.RowIndex
+                SepatientId = .Rows(i).Cells(0).Value
+                TextBox2.Text = .Rows(i).Cells(1).Value.ToString
+            End With
+            PnlSePatient.Visible = False
+            ' The search then offers only this owner's pets.
+            LoadCombo(cmbsepet, "PET_DETAILS", "select Pet_ID as code,Pet_Name as name from PET_DETAILS where Pet_Doctor in (" & allEmp & ") and Pet_Owner_Id = " & SepatientId & " order by Pet_Name", "-Select-", 0)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub PicSeClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PicSeClose.Click
+        PnlSePatient.Visible = False
+    End Sub
 #End Region
 
 #Region "Add New"

@@ -65,6 +65,10 @@ Partial Public Class frmInvoice
         If Dr.HasRows Then
             Gd_Invoice_File_No = Dr.Item("setup_invoice_file_no")
             Gs_Invoice_File_Prefix = Dr.Item("setup_invoice_file_prefix")
+            ' The totals add the setup's taxes; a missing rate counts as 0.
+            PublicTax1 = IIf(IsDBNull(Dr.Item("Setup_Tax1")), 0, Dr.Item("Setup_Tax1"))
+            PublicTax2 = IIf(IsDBNull(Dr.Item("Setup_Tax2")), 0, Dr.Item("Setup_Tax2"))
+            PublicTaxType = IIf(IsDBNull(Dr.Item("Setup_Tax_Type")), 0, Dr.Item("Setup_Tax_Type"))
         Else
             Gd_Invoice_File_No = FileNoType.FileNoNone
             Gs_Invoice_File_Prefix = ""
@@ -86,6 +90,8 @@ Partial Public Class frmInvoice
         ' document type therefore sits one index higher here than in cmbScrType.
         cmbSeType.SelectedIndex = 0
         cmbgraph.SelectedIndex = 0
+        ' The grid, the graphs and the prints write dates in the pattern this sets.
+        CL_DateFormat(dtpDate)
         gridView()
         ' This is set after cmbMadeBy is filled, so the text can match an item already in the
         ' list.

@@ -367,12 +367,13 @@ Partial Public Class frmInvoice
     End Sub
 
     Private Sub TxtSpeciality_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtSpeciality.TextChanged
-        ' NowView is held True during the reload, so the doctor and insurance handlers it may
-        ' trigger exit early. It is set back to False at the end.
-        NowView = True
+        ' LoadTreatment stops while NowView is True, so the charges load first. NowView is then
+        ' held True, so the doctor and insurance handlers the rest may trigger exit early. It is
+        ' set back to False at the end.
         LoadOthers = 1
         CmbCharges.SelectedIndex = 0
         LoadTreatment(False)
+        NowView = True
         DropTemp()
 
         LoadGredT()

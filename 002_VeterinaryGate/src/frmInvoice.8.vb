@@ -49,6 +49,8 @@ Partial Public Class frmInvoice
                 End If
 
 
+                ' The pets listed are the invoice owner's, so its pet can be selected below.
+                LoadCombo(cmbPatient, "PET_DETAILS", "select Pet_ID as code,Pet_Name as name from PET_DETAILS where Pet_Doctor in (" & allEmp & ") and Pet_Owner_Id = " & patientId & " order by Pet_Name", "-Select-", 0)
                 Dim PatC As Object
                 PatC = Val(IIf(IsDBNull(.Rows(CurIndex).Cells(4).Value), 31, .Rows(CurIndex).Cells(4).Value))
                 SelectCombo(cmbPatient, PatC, "")
@@ -172,7 +174,7 @@ Partial Public Class frmInvoice
                 End Select
 
 
-                InsId = .Rows(CurIndex).Cells(15).Value
+                InsId = .Rows(CurIndex).Cells(18).Value
                 GroupId = .Rows(CurIndex).Cells(23).Value
 
 

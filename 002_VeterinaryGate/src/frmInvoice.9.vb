@@ -1,7 +1,7 @@
 Partial Public Class frmInvoice
     Inherits System.Windows.Forms.Form
 
-    Private Sub LBLAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLAdd.Click
+    Private Sub LBLAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLAdd.Click, CmdAddItem.Click
         TxtPrice_Leave(sender, e)
         If CmbTreat.Enabled = False Then Exit Sub
 
@@ -183,7 +183,7 @@ Partial Public Class frmInvoice
 
     End Sub
 
-    Private Sub LBLRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLRemove.Click
+    Private Sub LBLRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LBLRemove.Click, CmdRemoveItem.Click
         Dim Prices, total As Double
         Dim Amount As Integer
         Dim RES As MsgBoxResult

@@ -255,6 +255,7 @@ Partial Class frmInvoice
         '
         'gridViewInv
         '
+        Me.gridViewInv.AllowUserToAddRows = False
         Me.gridViewInv.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control

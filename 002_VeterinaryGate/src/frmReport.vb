@@ -280,7 +280,7 @@ Public Class frmReport
             Case ReportsType.INV_ByPROV
                 crpt = New crptinvoice_provider
                 myText = "Invoices By Provider"
-            Case ReportsType.Invoices_patient
+            Case ReportsType.invoices_pet
                 crpt = New Crptinvoices_pet
                 myText = "Invoices By Provider"
                 '''products by retail price

@@ -420,8 +420,10 @@ CREATE TABLE Invoices (
   Inv_Tax1Val DOUBLE,
   Inv_Tax2Val DOUBLE,
   Inv_DiscountVal DOUBLE,
-  InvRefund INTEGER,
-  Inv_Out INTEGER
+  -- Start at 0, as number fields do in the Access file: a new invoice is written without
+  -- InvRefund and a receipt without Inv_Out.
+  InvRefund INTEGER DEFAULT 0,
+  Inv_Out INTEGER DEFAULT 0
 );
 
 CREATE TABLE inv_treatments (
