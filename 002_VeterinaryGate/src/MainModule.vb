@@ -57,6 +57,18 @@ Module MainModule
         cmd.CommandType = CommandType.Text
     End Sub
 
+    'run one statement on cmd, its values bound to the ? marks in order
+    Public Sub RunSql(ByVal strSql As String, ByVal ParamArray values() As Object)
+        State()
+        cmd.CommandText = strSql
+        cmd.Parameters.Clear()
+        For Each value As Object In values
+            cmd.Parameters.AddWithValue("?", value)
+        Next
+        cmd.ExecuteNonQuery()
+        cmd.Parameters.Clear()
+    End Sub
+
     'a report window shows the report chosen when it loads, so an open one is closed first
     Public Sub ReportState()
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray

@@ -95,18 +95,6 @@ Public Class frmDoctorStuff
         If IsDate(value) Then dtp.Value = Today + CDate(value).TimeOfDay
     End Sub
 
-    'run one statement, its values bound to the ? marks in order
-    Private Sub Run(ByVal strSql As String, ByVal ParamArray values() As Object)
-        State()
-        cmd.CommandText = strSql
-        cmd.Parameters.Clear()
-        For Each value As Object In values
-            cmd.Parameters.AddWithValue("?", value)
-        Next
-        cmd.ExecuteNonQuery()
-        cmd.Parameters.Clear()
-    End Sub
-
     Private Function Filled() As Boolean
         If Trim(txtFirstName.Text) = "" Then
             MsgBox("Enter the first name", MsgBoxStyle.Exclamation, Clinic)
@@ -171,11 +159,11 @@ Public Class frmDoctorStuff
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         If Not Filled() Then Exit Sub
-        Run("insert into EMPLOYEES (emp_firstname, emp_lastname, emp_designation, emp_dept, emp_dayoff, emp_starttime, emp_closetime, emp_appointment, emp_Break_from, emp_Break_to, Emp_StartDay) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", Fields())
+        RunSql("insert into EMPLOYEES (emp_firstname, emp_lastname, emp_designation, emp_dept, emp_dayoff, emp_starttime, emp_closetime, emp_appointment, emp_Break_from, emp_Break_to, Emp_StartDay) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", Fields())
         State()
         cmd.CommandText = "select max(empId) from EMPLOYEES"
         All_Doctors = IIf(All_Doctors = "", "", All_Doctors & ",") & cmd.ExecuteScalar
-        Run("update emp set All_Doctors = ? where empid = ?", All_Doctors, EmpId)
+        RunSql("update emp set All_Doctors = ? where empid = ?", All_Doctors, EmpId)
         ' allEmp, the doctors at work today, is worked out again from All_Doctors.
         AvailableDoc()
         MsgBox(msgSuccess, MsgBoxStyle.Information, Clinic)
@@ -184,7 +172,7 @@ Public Class frmDoctorStuff
 
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         If staffId = 0 OrElse Not Filled() Then Exit Sub
-        Run("update EMPLOYEES set emp_firstname = ?, emp_lastname = ?, emp_designation = ?, emp_dept = ?, emp_dayoff = ?, emp_starttime = ?, emp_closetime = ?, emp_appointment = ?, emp_Break_from = ?, emp_Break_to = ?, Emp_StartDay = ? where empId = ?", Fields(staffId))
+        RunSql("update EMPLOYEES set emp_firstname = ?, emp_lastname = ?, emp_designation = ?, emp_dept = ?, emp_dayoff = ?, emp_starttime = ?, emp_closetime = ?, emp_appointment = ?, emp_Break_from = ?, emp_Break_to = ?, Emp_StartDay = ? where empId = ?", Fields(staffId))
         MsgBox(msgEdited, MsgBoxStyle.Information, Clinic)
         clearMe()
     End Sub
@@ -192,7 +180,7 @@ Public Class frmDoctorStuff
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         If staffId = 0 Then Exit Sub
         If MsgBox(msgDeleteCo, MsgBoxStyle.YesNo, Clinic) <> MsgBoxResult.Yes Then Exit Sub
-        Run("delete from EMPLOYEES where empId = ?", staffId)
+        RunSql("delete from EMPLOYEES where empId = ?", staffId)
         MsgBox(msgDeleted, MsgBoxStyle.Information, Clinic)
         clearMe()
     End Sub

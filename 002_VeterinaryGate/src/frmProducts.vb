@@ -62,18 +62,6 @@ Public Class frmProducts
         txtName.Focus()
     End Sub
 
-    'run one statement, its values bound to the ? marks in order
-    Private Sub Run(ByVal strSql As String, ByVal ParamArray values() As Object)
-        State()
-        cmd.CommandText = strSql
-        cmd.Parameters.Clear()
-        For Each value As Object In values
-            cmd.Parameters.AddWithValue("?", value)
-        Next
-        cmd.ExecuteNonQuery()
-        cmd.Parameters.Clear()
-    End Sub
-
     Private Function Filled() As Boolean
         If Trim(txtName.Text) = "" Then
             MsgBox("Enter the product name", MsgBoxStyle.Exclamation, Clinic)
@@ -103,7 +91,7 @@ Public Class frmProducts
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         If Not Filled() Then Exit Sub
-        Run("insert into Products (Item_Name, Generic, Form_Id, Item_stregnth, Item_size, Item_Dosage, Quantity) values (?, ?, ?, ?, ?, ?, 0)", _
+        RunSql("insert into Products (Item_Name, Generic, Form_Id, Item_stregnth, Item_size, Item_Dosage, Quantity) values (?, ?, ?, ?, ?, ?, 0)", _
             Trim(txtName.Text), Trim(txtGeneric.Text), CInt(GetItemData(cmbForm)), Trim(txtStrength.Text), Trim(txtSize.Text), Trim(txtDosage.Text))
         MsgBox(msgSuccess, MsgBoxStyle.Information, Clinic)
         clearMe()
@@ -111,7 +99,7 @@ Public Class frmProducts
 
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         If productId = 0 OrElse Not Filled() Then Exit Sub
-        Run("update Products set Item_Name = ?, Generic = ?, Form_Id = ?, Item_stregnth = ?, Item_size = ?, Item_Dosage = ? where Product_Id = ?", _
+        RunSql("update Products set Item_Name = ?, Generic = ?, Form_Id = ?, Item_stregnth = ?, Item_size = ?, Item_Dosage = ? where Product_Id = ?", _
             Trim(txtName.Text), Trim(txtGeneric.Text), CInt(GetItemData(cmbForm)), Trim(txtStrength.Text), Trim(txtSize.Text), Trim(txtDosage.Text), productId)
         MsgBox(msgEdited, MsgBoxStyle.Information, Clinic)
         clearMe()
@@ -120,7 +108,7 @@ Public Class frmProducts
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         If productId = 0 Then Exit Sub
         If MsgBox(msgDeleteCo, MsgBoxStyle.YesNo, Clinic) <> MsgBoxResult.Yes Then Exit Sub
-        Run("delete from Products where Product_Id = ?", productId)
+        RunSql("delete from Products where Product_Id = ?", productId)
         MsgBox(msgDeleted, MsgBoxStyle.Information, Clinic)
         clearMe()
     End Sub

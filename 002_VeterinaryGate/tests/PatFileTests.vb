@@ -69,6 +69,24 @@ Public Class PatFileTests
         Forms.Main.Close()
     End Sub
 
+    ' A list with no combo (insurance companies) adds, renames and deletes a row through the shared form.
+    <Fact>
+    Public Sub AListWithoutAComboAddsEditsAndDeletesItsRows()
+        Dim f = OpenPatFile()
+        f.cmbInsurance.SelectedIndex = 1
+        Dim ins = Forms.frmInsurance
+        ins.txtName.Text = "ACME" : ins.cmdSave.PerformClick()
+        ClickRow(ins.gridList, 0)
+        ins.txtName.Text = "ACME PETS" : ins.cmdEdit.PerformClick()
+        Assert.Equal("ACME PETS,Pet Insurance", Scalar("select group_concat(Ins_name) from (select Ins_name from Patient_Insurances order by Ins_name)"))
+        ClickRow(ins.gridList, 0)
+        Answer = True : ins.cmdDelete.PerformClick()
+        Assert.Equal(1L, Scalar("select count(*) from Patient_Insurances"))
+        ins.Close()
+        Assert.Equal(3, f.cmbInsurance.Items.Count)
+        Forms.Main.Close()
+    End Sub
+
     <Fact>
     Public Sub AnOwnerWithoutANameAndAnEleventhOwnerAreRefused()
         Dim f = OpenPatFile()

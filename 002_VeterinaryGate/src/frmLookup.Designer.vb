@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmGenetic
+Partial Class frmLookup
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -22,14 +22,14 @@ Partial Class frmGenetic
         Me.Label1 = New System.Windows.Forms.Label
         Me.txtName = New System.Windows.Forms.TextBox
         Me.Label2 = New System.Windows.Forms.Label
-        Me.cmbPetType = New System.Windows.Forms.ComboBox
+        Me.cmbCategory = New System.Windows.Forms.ComboBox
         Me.cmdSave = New System.Windows.Forms.Button
         Me.cmdEdit = New System.Windows.Forms.Button
         Me.cmdDelete = New System.Windows.Forms.Button
         Me.cmdClear = New System.Windows.Forms.Button
         Me.cmdClose = New System.Windows.Forms.Button
-        Me.gridGenetic = New System.Windows.Forms.DataGridView
-        CType(Me.gridGenetic, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.gridList = New System.Windows.Forms.DataGridView
+        CType(Me.gridList, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'Label1
@@ -37,7 +37,6 @@ Partial Class frmGenetic
         Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(12, 15)
         Me.Label1.Name = "Label1"
-        Me.Label1.Text = "Breed"
         '
         'txtName
         '
@@ -51,15 +50,14 @@ Partial Class frmGenetic
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(12, 42)
         Me.Label2.Name = "Label2"
-        Me.Label2.Text = "Pet type"
         '
-        'cmbPetType
+        'cmbCategory
         '
-        Me.cmbPetType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmbPetType.Location = New System.Drawing.Point(100, 39)
-        Me.cmbPetType.Name = "cmbPetType"
-        Me.cmbPetType.Size = New System.Drawing.Size(318, 21)
-        Me.cmbPetType.TabIndex = 1
+        Me.cmbCategory.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbCategory.Location = New System.Drawing.Point(100, 39)
+        Me.cmbCategory.Name = "cmbCategory"
+        Me.cmbCategory.Size = New System.Drawing.Size(318, 21)
+        Me.cmbCategory.TabIndex = 1
         '
         'cmdSave
         '
@@ -106,37 +104,37 @@ Partial Class frmGenetic
         Me.cmdClose.Text = "Close"
         Me.cmdClose.UseVisualStyleBackColor = False
         '
-        'gridGenetic
+        'gridList
         '
-        Me.gridGenetic.AllowUserToAddRows = False
-        Me.gridGenetic.AllowUserToDeleteRows = False
-        Me.gridGenetic.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.gridGenetic.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.gridGenetic.Location = New System.Drawing.Point(12, 105)
-        Me.gridGenetic.MultiSelect = False
-        Me.gridGenetic.Name = "gridGenetic"
-        Me.gridGenetic.ReadOnly = True
-        Me.gridGenetic.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.gridGenetic.Size = New System.Drawing.Size(406, 278)
-        Me.gridGenetic.TabIndex = 7
+        Me.gridList.AllowUserToAddRows = False
+        Me.gridList.AllowUserToDeleteRows = False
+        Me.gridList.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.gridList.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.gridList.Location = New System.Drawing.Point(12, 105)
+        Me.gridList.MultiSelect = False
+        Me.gridList.Name = "gridList"
+        Me.gridList.ReadOnly = True
+        Me.gridList.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.gridList.Size = New System.Drawing.Size(406, 278)
+        Me.gridList.TabIndex = 7
         '
-        'frmGenetic
+        'frmLookup
         '
         Me.ClientSize = New System.Drawing.Size(430, 395)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.txtName)
         Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.cmbPetType)
+        Me.Controls.Add(Me.cmbCategory)
         Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmdEdit)
         Me.Controls.Add(Me.cmdDelete)
         Me.Controls.Add(Me.cmdClear)
         Me.Controls.Add(Me.cmdClose)
-        Me.Controls.Add(Me.gridGenetic)
+        Me.Controls.Add(Me.gridList)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
-        Me.Name = "frmGenetic"
-        CType(Me.gridGenetic, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Name = "frmLookup"
+        CType(Me.gridList, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -144,11 +142,11 @@ Partial Class frmGenetic
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtName As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents cmbPetType As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbCategory As System.Windows.Forms.ComboBox
     Friend WithEvents cmdSave As System.Windows.Forms.Button
     Friend WithEvents cmdEdit As System.Windows.Forms.Button
     Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents cmdClear As System.Windows.Forms.Button
     Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents gridGenetic As System.Windows.Forms.DataGridView
+    Friend WithEvents gridList As System.Windows.Forms.DataGridView
 End Class
