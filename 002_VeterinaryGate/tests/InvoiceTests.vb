@@ -22,7 +22,7 @@ Public Class InvoiceTests
     ' The report windows and the main window close, and what they leave in the queue is handled.
     Private Sub Done()
         ReportState()
-        Forms.Main.Close()
+        CloseMain()
         Application.DoEvents()
     End Sub
 

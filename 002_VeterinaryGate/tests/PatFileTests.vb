@@ -80,11 +80,11 @@ Public Class PatFileTests
         ins.txtName.Text = "ACME PETS" : ins.cmdEdit.PerformClick()
         Assert.Equal("ACME PETS,Pet Insurance", Scalar("select group_concat(Ins_name) from (select Ins_name from Patient_Insurances order by Ins_name)"))
         ClickRow(ins.gridList, 0)
-        Answer = True : ins.cmdDelete.PerformClick()
+        Answer = DialogResult.Yes : ins.cmdDelete.PerformClick()
         Assert.Equal(1L, Scalar("select count(*) from Patient_Insurances"))
         ins.Close()
         Assert.Equal(3, f.cmbInsurance.Items.Count)
-        Forms.Main.Close()
+        CloseMain()
     End Sub
 
     <Fact>
