@@ -132,7 +132,7 @@ Partial Public Class frmInvoice
         ds.Tables.Add(dt)
         ' The schema of this one-column photo table is written under the application's database
         ' folder on every print.
-        ds.WriteXmlSchema(System.AppDomain.CurrentDomain.BaseDirectory & "\database\DSphoto.xsd")
+        ds.WriteXmlSchema(System.AppDomain.CurrentDomain.BaseDirectory & "\Database\DSphoto.xsd")
 
         Dim Crp As New CRT_INVOICE_BRITISH
 
