@@ -107,8 +107,13 @@ Public Class frmnewPatPhoto
         End Try
     End Sub
 
-    Private Sub cmdPrintImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+    Private Sub cmdPrintImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdprint.Click
+        ' imgPD_PrintPage draws the selected pictures.
+        Try
+            imgPD.Print()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
+        End Try
     End Sub
 
     Private Sub frmPatPhoto_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
