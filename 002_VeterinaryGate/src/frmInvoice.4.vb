@@ -110,6 +110,8 @@ Partial Public Class frmInvoice
             End If
             ' An empty discount is saved as 0.
             If txtDiscount.Text = "" Then txtDiscount.Text = "0"
+            ' The status is stored as the final balance gives it.
+            CalInvoices()
 
             ' A visible balance group means an existing invoice is being edited. Otherwise a new
             ' one is created.

@@ -179,6 +179,8 @@ Partial Public Class frmInvoice
 
         ' A blank discount is written back as "0" so the form shows what was saved.
         If txtDiscount.Text = "" Then txtDiscount.Text = "0"
+        ' The status is stored as the final balance gives it.
+        CalInvoices()
 
         Dim Stat As Byte = 0
 

@@ -110,9 +110,10 @@ Public Class InvoiceTests
     End Sub
 
     <Fact>
-    Public Sub AnInvoiceFoundByItsOwnerPrintsAndABalancePaymentLowersItsBalance()
+    Public Sub AnInvoiceFoundByItsOwnerPrintsAndPayingOffItsBalanceStoresItPaid()
         Dim frm As frmInvoice = Open()
         SaveTwoLines(frm)
+        Assert.Equal(2L, Scalar("select inv_status from Invoices"))
         frm.TextBox2.Text = "SMI"
         ClickRow(frm.GrdSePatient, 0)
         frm.CmdSearch.PerformClick()
@@ -122,12 +123,19 @@ Public Class InvoiceTests
         frm.cmdPrintInvo.PerformClick()
         Assert.Contains("Parameter Pm-INVOICES.inv_id = 1", Forms.frmReport.rptViewer.ShownLines)
         frm.cmbScrType.SelectedIndex = 3
-        frm.TxtPpaid.Text = "30"
-        Assert.Equal("54.55", frm.txtBalance.Text)
+        frm.TxtPpaid.Text = "84.55"
+        Assert.Equal("0", frm.txtBalance.Text)
         frm.cmdEdit.PerformClick()
         Assert.Contains(msgEdited, Messages)
-        Assert.Equal(54.55, Scalar("select Inv_Balance from Invoices"))
-        Assert.Equal(80.0, Scalar("select sum(inv_pay_pat) from inv_payments"))
+        Assert.Equal(0.0, Scalar("select Inv_Balance from Invoices"))
+        Assert.Equal(1L, Scalar("select inv_status from Invoices"))
+        Assert.Equal(134.55, Scalar("select sum(inv_pay_pat) from inv_payments"))
+        ' A receipt made from the paid-off invoice is a new row, stored as paid too.
+        frm.CmdSearch.PerformClick()
+        ClickRow(frm.gridViewInv, 0)
+        frm.cmbScrType.SelectedIndex = 2
+        frm.cmdEdit.PerformClick()
+        Assert.Equal(1L, Scalar("select inv_status from Invoices where Inv_Inv = 2"))
         Done()
     End Sub
 
