@@ -245,7 +245,7 @@ Partial Public Class FrmAPP_Info
 
         ' Uses the same filter as the row query below, so the arrays are sized to the rows it
         ' returns.
-        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         cmd.CommandText = Strsql
         AppNumber = cmd.ExecuteScalar()
 
@@ -253,7 +253,7 @@ Partial Public Class FrmAPP_Info
 
         Strsql = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to " & _
                  "FROM appointments " & _
-        "where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        "where app_status <> 3 And app_doctor= " & DocID & "  And app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
 
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader()
