@@ -53,6 +53,7 @@ Partial Public Class FrmAPP_Info
             PatientId = 0
         Else
             PatId = Dr.Item("PatientId")
+            PatientId = Dr.Item("PatientId")
         End If
         Dr.Close()
         Dim Check As Integer = PatientId
@@ -83,11 +84,12 @@ Partial Public Class FrmAPP_Info
 
 
         Dim BKK As String = Trim(TXTFirst.Text) & " " & Trim(TXTLast.Text)
-        Sql = "select patientId from PATIENT_DETAILS  where Patient_Details.patient_firstname+' '+Patient_Details.patient_lastname ='" & Replace(BKK, "'", "''") & "'"
+        Sql = "select patientId from PATIENT_DETAILS  where Patient_Details.patient_firstname+' '+Patient_Details.patient_lastname ='" & Replace(BKK, "'", "''") & "' order by patientId desc"
         cmd.CommandText = Sql
         Dr = cmd.ExecuteReader()
         Dr.Read()
         Dim PtID As Integer = Dr("patientId")
+        If Check <> 0 Then PtID = Check
         Dr.Close()
 
         'Insert into PET Table
@@ -225,7 +227,7 @@ Partial Public Class FrmAPP_Info
         State()
         If Not Dr.IsClosed Then Dr.Close()
         If CmbStatus.Text = "Booked" Then
-            Sql = "Select * from appointments where app_pet_Id = " & GetItemData(cmbPatient, -1) & " and app_status = 2 and app_date_modified =#" & DtPicker.Value.ToShortDateString & "# and app_time_from >= #" & CDate(CmbFrom.Text) & "#"
+            Sql = "Select * from appointments where app_pet_Id = " & GetItemData(cmbPatient, -1) & " and app_status = 2 and app_date_modified =#" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and app_time_from >= #" & CDate(CmbFrom.Text).ToString("HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
             cmd.CommandText = Sql
             Dr = cmd.ExecuteReader
             If Dr.HasRows Then
@@ -237,7 +239,7 @@ Partial Public Class FrmAPP_Info
         End If
         State()
         If Not Dr.IsClosed Then Dr.Close()
-        Strsql = "Select * from appointments where app_pet_Id=" & PatId & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "Select * from appointments where app_pet_Id=" & PatId & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         s = CmbFrom.Text
@@ -252,7 +254,7 @@ Partial Public Class FrmAPP_Info
                 Max = Format(Dr("app_time_to"), "t")
                 arr(1) = Min
                 arr(2) = Max
-                If arr(0) >= arr(1) And arr(0) <= arr(2) And arr(3) >= arr(1) And arr(3) <= arr(2) Then
+                If arr(0) < arr(2) And arr(3) > arr(1) Then
                     MsgBox("This Animal Has An Appointment with Another Doctor,please select another time", MsgBoxStyle.Critical, Clinic)
                     Exit Sub
                 End If
@@ -267,7 +269,7 @@ Partial Public Class FrmAPP_Info
 
         State()
         If Not Dr.IsClosed Then Dr.Close()
-        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor, -1) & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor, -1) & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         s = CmbFrom.Text
@@ -294,7 +296,7 @@ Partial Public Class FrmAPP_Info
                         MsgBox("This Doctor Has An Appointment with Another Animal,please select another time", MsgBoxStyle.Critical, Clinic)
                         Exit Sub
                     End If
-                    If arr(3) <= arr(2) Then
+                    If arr(2) > arr(0) Then
                         MsgBox("This Doctor Has An Appointment with Another Animal,please select another time", MsgBoxStyle.Critical, Clinic)
                         Exit Sub
                     End If
