@@ -140,9 +140,9 @@ Partial Public Class FrmAPP_Info
         State()
 
         If Not Dr.IsClosed Then Dr.Close()
-        ' The # delimiters mark a date literal. It is built from the current culture's short date
-        ' string, so the match depends on that format.
-        Strsql = "Select * from appointments where app_pet_Id=" & PatId & " and appid <> " & AppID & " and app_date_modified =#" & DtPicker.Value.ToShortDateString & "#"
+        ' The # delimiters mark a date literal. It is built month first, the order the database
+        ' reads such literals in, whatever the current culture.
+        Strsql = "Select * from appointments where app_pet_Id=" & PatId & " and appid <> " & AppID & " and app_date_modified =#" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         NewFrom = CmbFrom.Text
@@ -161,11 +161,11 @@ Partial Public Class FrmAPP_Info
                 EndTimeS = Format(Dr("app_time_to"), "t")
                 Times(1) = StartTimeS
                 Times(2) = EndTimeS
-                ' The first test catches a new slot that lies wholly inside a stored one, for
-                ' example 09:15–09:45 inside 09:00–10:00. The ElseIf catches a stored slot that
-                ' lies wholly inside the new one. The bounds are inclusive, so touching ends count
-                ' as a clash.
-                If Times(0) >= Times(1) And Times(0) <= Times(2) And Times(3) >= Times(1) And Times(3) <= Times(2) Then
+                ' The first test catches any overlap between the new slot and a stored one, for
+                ' example 09:15–09:45 inside 09:00–10:00 or 09:30–10:30 across it. The ElseIf, for a
+                ' stored slot that lies wholly inside the new one, is already covered by it. Touching
+                ' ends are no clash.
+                If Times(0) < Times(2) And Times(3) > Times(1) Then
                     ' A clash is reported only when ISEDIT is set. A row whose short-time start
                     ' equals TXTFORM is passed over.
                     If ISEDIT Then
@@ -194,7 +194,7 @@ Partial Public Class FrmAPP_Info
         If Not Dr.IsClosed Then Dr.Close()
         ' Rows with app_status 3 do not block the doctor. appId <> AppID keeps the appointment
         ' being edited from clashing with itself.
-        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor, -1) & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToShortDateString & "# and appId <>" & AppID
+        Strsql = "Select * from appointments where app_doctor=" & GetItemData(cmbDoctor, -1) & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and appId <>" & AppID
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         NewFrom = CmbFrom.Text
@@ -207,9 +207,7 @@ Partial Public Class FrmAPP_Info
                 EndTimeS = Format(Dr("app_time_to"), "t")
                 Times(1) = StartTimeS
                 Times(2) = EndTimeS
-                ' An identical slot ends the scan, so rows read after it are not checked.
-                If Times(0) = Times(1) And Times(2) = Times(3) Then Exit While
-                If Times(0) >= Times(1) And Times(0) <= Times(2) And Times(3) >= Times(1) And Times(3) <= Times(2) Then
+                If Times(0) < Times(2) And Times(3) > Times(1) Then
                     If ISEDIT Then
                         If StartTimeS <> TXTFORM Then
                             MsgBox("This Doctor Has An Appointment with Animal ,please select another time", MsgBoxStyle.Critical, Clinic)
@@ -314,6 +312,12 @@ Partial Public Class FrmAPP_Info
             CmbFrom.Focus()
             Exit Sub
         End If
+        If CDate(CmbTo.Text).TimeOfDay <= CDate(CmbFrom.Text).TimeOfDay Then
+            Tips.SetToolTip(CmbTo, "Please Select right From:To time")
+            ErrProvider.SetError(CmbTo, "Please Select right From:To time")
+            CmbFrom.Focus()
+            Exit Sub
+        End If
 
         If Me.cmbPatient.SelectedIndex = 0 Then
             Tips.SetToolTip(cmbPatient, "Please Select Animal")
@@ -346,7 +350,7 @@ Partial Public Class FrmAPP_Info
         If Not Dr.IsClosed Then Dr.Close()
         ' This query has no appid or status filter. The appointment being followed up therefore
         ' counts as a clash when the new slot overlaps it on the same day.
-        Strsql = "Select * from appointments where app_Pet_Id=" & PatId & " and app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+        Strsql = "Select * from appointments where app_Pet_Id=" & PatId & " and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         cmd.CommandText = Strsql
         Dr = cmd.ExecuteReader
         NewFrom = CmbFrom.Text
@@ -360,7 +364,7 @@ Partial Public Class FrmAPP_Info
                 EndTimeS = Format(Dr("app_time_to"), "t")
                 Times(1) = StartTimeS
                 Times(2) = EndTimeS
-                If Times(0) >= Times(1) And Times(0) <= Times(2) And Times(3) >= Times(1) And Times(3) <= Times(2) Then
+                If Times(0) < Times(2) And Times(3) > Times(1) Then
                     MsgBox("This Animal Has An Appointment with Another Doctor,please select another time", MsgBoxStyle.Critical, Clinic)
                     Exit Sub
                 ElseIf Times(1) >= Times(0) And Times(1) <= Times(3) And Times(2) >= Times(0) And Times(2) <= Times(3) Then
@@ -368,6 +372,21 @@ Partial Public Class FrmAPP_Info
                     Exit Sub
                 End If
 
+            End While
+        End If
+        Dr.Close()
+        State()
+        Strsql = "Select * from appointments where app_doctor=" & DocID & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
+        cmd.CommandText = Strsql
+        Dr = cmd.ExecuteReader
+        If Dr.HasRows Then
+            While Dr.Read()
+                Times(1) = Format(Dr("app_time_from"), "t")
+                Times(2) = Format(Dr("app_time_to"), "t")
+                If Times(0) < Times(2) And Times(3) > Times(1) Then
+                    MsgBox("This Doctor Has An Appointment with Animal ,please select another time", MsgBoxStyle.Critical, Clinic)
+                    Exit Sub
+                End If
             End While
         End If
         Dr.Close()
