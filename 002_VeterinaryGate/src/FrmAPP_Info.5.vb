@@ -44,6 +44,10 @@ Partial Public Class FrmAPP_Info
                 .Columns(7).Visible = False
             End With
         Catch ex As Exception
+            grdpatient.DataSource = Nothing
+            Panel1.Visible = False
+            MsgBox(ex.Message, vbInformation, msgTitle)
+            Exit Sub
         End Try
         grdpatient.Visible = True
         Panel1.Visible = True
@@ -263,7 +267,7 @@ Partial Public Class FrmAPP_Info
         Dr.Close()
         cmd.CommandText = "select Pet_File from Pet_Details where Pet_File=?"
         cmd.Parameters.Clear()
-        cmd.Parameters.AddWithValue("?", txtFile.Text)
+        cmd.Parameters.AddWithValue("?", Trim(txtFile.Text))
         Dr = cmd.ExecuteReader
         cmd.Parameters.Clear()
         ' A file number already in Pet_Details stops the save before anything is inserted.
@@ -316,7 +320,7 @@ Partial Public Class FrmAPP_Info
             xGroup = "28" & ","
 
             cmd.CommandText = "insert into Pet_Details(Pet_Owner_Id,Pet_Name,Pet_Doctor,Pet_File,Pet_Disease,Type_Id,Pet_Sex)" _
-                            & "values(" & PatientId & ",?,'" & GetItemData(cmbDoctor, -1) & "',?,'" & xGroup & "'," _
+                            & "values(" & PatientId & ",?,'" & GetItemData(CmbDr, -1) & "',?,'" & xGroup & "'," _
                             & GetItemData(CmbPetType, -1) & "," & GetItemData(CmbPetSex, -1) & ")"
             cmd.Parameters.AddWithValue("?", Trim(TXTPetName.Text))
             cmd.Parameters.AddWithValue("?", Trim(txtFile.Text))
@@ -335,7 +339,7 @@ Partial Public Class FrmAPP_Info
             xGroup = "28" & ","
 
             cmd.CommandText = "insert into Pet_Details(Pet_Owner_Id,Pet_Name,Pet_Doctor,Pet_File,Pet_Disease,Type_Id,Pet_Sex)" _
-                            & "values(" & NewPatID & ",?,'" & GetItemData(cmbDoctor, -1) & "',?,'" & xGroup & "'," _
+                            & "values(" & NewPatID & ",?,'" & GetItemData(CmbDr, -1) & "',?,'" & xGroup & "'," _
                             & GetItemData(CmbPetType, -1) & "," & GetItemData(CmbPetSex, -1) & ")"
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("?", Trim(TXTPetName.Text))
@@ -404,6 +408,7 @@ Partial Public Class FrmAPP_Info
         ' The combos must be loaded before ClearGroup sets their SelectedIndex to 0.
         LoadGroup()
         ClearGroup()
+        loadClinicData()
         Try
             SelectCombo(CmbDr, CInt(GetItemData(cmbDoctor, -1)), "")
         Catch
@@ -415,6 +420,7 @@ Partial Public Class FrmAPP_Info
     Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
         LoadGroup()
         ClearGroup()
+        loadClinicData()
     End Sub
 
     Private Function GetNullData() As Boolean
@@ -501,6 +507,7 @@ Partial Public Class FrmAPP_Info
         GroupBox4.Enabled = True
         ' Clearing the search text reruns LoadOwners, which resets the selected owner to 0.
         TextBox1.Text = ""
+        NewPatID = 0
         txtFile.Text = ""
         TXTPetName.Text = ""
         CmbPetType.SelectedIndex = 0
