@@ -62,6 +62,7 @@ Partial Public Class FrmAPP_Info
             Call loadClinicData()
 
         Catch ex As Exception
+            MsgBox(ex.Message, vbInformation, msgTitle)
         End Try
     End Sub
     Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
