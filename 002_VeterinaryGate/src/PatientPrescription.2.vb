@@ -116,6 +116,7 @@ Partial Class PatientPrescription
 
         SepatientId = 0
         cmbSeDoctor.SelectedIndex = 0
+        cmbsepet.SelectedIndex = 0
 
         cmbSePat.Enabled = True
         cmbSeDoctor.Enabled = True
@@ -171,8 +172,8 @@ Partial Class PatientPrescription
         Else
 
             ' The date range is always applied, so every later filter is joined with " and ".
-            ' Dates go in as #...# literals built from the current culture's short date format.
-            wCond = " rx.rx_visited_date >= #" & Dtfrom.Value.ToShortDateString & "# and rx.rx_visited_date <= #" & Dtto.Value.ToShortDateString & "# "
+            ' Dates go in as #...# literals in month/day/year order, whatever the current culture.
+            wCond = " rx.rx_visited_date >= #" & Dtfrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and rx.rx_visited_date <= #" & Dtto.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# "
 
         End If
 
@@ -232,10 +233,10 @@ Partial Class PatientPrescription
                                 & ",EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS Doctor, RX.rx_doctor, RX.rx_pres, Pet_Details.Pet_ID, Pet_Details.Pet_Owner_Id, RX.rx_visited_date " _
           & "FROM (RX INNER JOIN (Pet_Details INNER JOIN PATIENT_DETAILS ON Pet_Details.Pet_Owner_Id = PATIENT_DETAILS.patientId) ON RX.RX_Pet = Pet_Details.Pet_ID) INNER JOIN EMPLOYEES ON RX.rx_doctor = EMPLOYEES.empId "
         Sql = Sql & " where " & wCond
-        ' The query is captured before ORDER BY is added, so the view below is created from the
-        ' filtered select without ordering.
-        SelectQ = Sql
+        ' The query is captured after ORDER BY is added, so the view below holds the same ten
+        ' rows that the grid shows.
         Sql = Sql & "  ORDER BY RX.rxId DESC"
+        SelectQ = Sql
 
         cmd.CommandText = Sql
         ad.SelectCommand = cmd
