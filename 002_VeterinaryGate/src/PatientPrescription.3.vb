@@ -222,7 +222,7 @@ Partial Public Class PatientPrescription
         Dim m As Boolean = False
         If txtsepat.Text = "" Then
             ' Empty text runs no query; it only refilters rows already loaded, hiding patientId 0.
-            ds.Tables("PATIENT_DETAILS").DefaultView.RowFilter = "patientId<>0"
+            If ds.Tables.Contains("PATIENT_DETAILS") Then ds.Tables("PATIENT_DETAILS").DefaultView.RowFilter = "patientId<>0"
         Else
             ' Input made only of digits is searched as a mobile number. Anything else is matched
             ' against pet name or owner last name.
@@ -377,6 +377,7 @@ Partial Public Class PatientPrescription
         DR(1) = BR.ReadBytes(BR.BaseStream.Length)
         tbl.Rows.Add(DR)
         BR = Nothing
+        FS.Close()
         FS = Nothing
     End Sub
 
@@ -476,8 +477,8 @@ Partial Public Class PatientPrescription
     Public Sub gridViewDia()
         Dim Onstr As String = ""
         If Trim(cmbDiagnosis.Text) <> "" Then
-            Onstr = "Products.Item_Name like @diagname"
-            Onstr = Onstr & " or Products.Generic like @diaggeneric"
+            Onstr = "(Products.Item_Name like @diagname"
+            Onstr = Onstr & " or Products.Generic like @diaggeneric)"
         End If
         If Trim(txtseproduct.Text) <> "" Then
             If Onstr = "" Then
