@@ -74,7 +74,7 @@ Partial Public Class PatientPrescription
             ' share the typed prefix get separate rows.
             Sql = "create view pres_prod_graph_Insert as " & _
                            "select Count(rx.rx_pres),rx.rx_pres,month(rx_visited_date),year(rx_visited_date),month(rx_visited_date)& '/' & year(rx_visited_date) as Ds " & _
-                           "from rx where rx.rx_pres like '" & Replace(txtseproduct.Text, "'", "''") & "%' and rx_visited_date >= #" & Dtfrom.Value & "# and rx_visited_date <=#" & Dtto.Value & "# " & _
+                           "from rx where rx.rx_pres like '" & Replace(txtseproduct.Text, "'", "''") & "%' and rx_visited_date >= #" & Dtfrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and rx_visited_date <=#" & Dtto.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# " & _
                            "group by rx.rx_pres,month(rx_visited_date),year(rx_visited_date)"
             cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
@@ -278,10 +278,10 @@ Partial Public Class PatientPrescription
     Private Sub PASESR1()
         Dim N As Boolean = False
         Try
-            ' An empty box resets patientId, not SepatientId, and leaves the result list as it
+            ' An empty box resets SepatientId and leaves the result list as it
             ' was.
             If Trim(TxtSePatient.Text) = "" Then
-                patientId = 0
+                SepatientId = 0
                 Return
             End If
 
