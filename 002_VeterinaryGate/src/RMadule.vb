@@ -691,7 +691,7 @@ Module Doctors_Ava
                 End While
                 ' Every id is added with a leading comma, so this drops the first one. For
                 ' example, ",3,7" becomes "3,7".
-                allEmp = head.Substring(1, head.Length - 1)
+                allEmp = If(head = "", "", head.Substring(1, head.Length - 1))
                 If allEmp = "" Then
                     MsgBox("All Staff is day off today, Application will exit now!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Clinic)
                     Application.Exit()
@@ -702,7 +702,7 @@ Module Doctors_Ava
             ' Any failure above ends up here, including a failed query. allEmp keeps whatever it
             ' held before this call.
             If allEmp = "" Then
-                MsgBox("All Staff is day off today, Application will exit now!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Clinic)
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Clinic)
                 Application.Exit()
             End If
         End Try
