@@ -177,7 +177,7 @@ Partial Public Class frmApp
                 End If
                 ' First look for an appointment that starts exactly at this slot for this doctor,
                 ' pet and day.
-                cmd.CommandText = "Select * from appointments where  app_doctor=" & DocID & "and app_pet_Id=" & PetId & " and app_date_modified= #" & Dates(MoveCol - 1).ToShortDateString & "# and app_time_from=#" & TempTime1 & " #"
+                cmd.CommandText = "Select * from appointments where  app_doctor=" & DocID & "and app_pet_Id=" & PetId & " and app_date_modified= #" & Dates(MoveCol - 1).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and app_time_from=#" & TempTime1 & " #"
                 Dr = cmd.ExecuteReader
                 Do While Dr.Read
                     FrmAPP_Info.AppID = Dr("appId")
@@ -196,7 +196,7 @@ Partial Public Class frmApp
                     If Not Dr.IsClosed Then
                         Dr.Close()
                     End If
-                    cmd.CommandText = "Select * from appointments where  app_doctor=" & DocID & "and app_pet_Id=" & PetId & " and app_date_modified= #" & Dates(MoveCol - 1).ToShortDateString & "# and app_time_from<=#" & TempTime1 & " #"
+                    cmd.CommandText = "Select * from appointments where  app_doctor=" & DocID & "and app_pet_Id=" & PetId & " and app_date_modified= #" & Dates(MoveCol - 1).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and app_time_from<=#" & TempTime1 & " # order by app_time_from"
                     Dr = cmd.ExecuteReader
                     Do While Dr.Read
                         FrmAPP_Info.AppID = Dr("appId")
