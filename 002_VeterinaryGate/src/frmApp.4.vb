@@ -210,7 +210,7 @@ Partial Public Class frmApp
             & " INNER JOIN EMPLOYEES ON appointments.app_doctor = EMPLOYEES.empId)" _
             & " INNER JOIN Pet_Details ON appointments.app_Pet_Id = Pet_Details.Pet_ID)" _
             & " INNER JOIN PATIENT_DETAILS ON Pet_Details.Pet_Owner_Id = PATIENT_DETAILS.patientId" _
-            & " where app_date_modified between #" & Dates(0).ToShortDateString & "# and #" & Dates(6).ToShortDateString _
+            & " where app_date_modified between #" & Dates(0).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and #" & Dates(6).ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) _
             & "# and appointments.app_doctor in (" & All_Doctors & ") and appointments.app_doctor =" & DocID
         Test = Test & OrderBy
         State()
@@ -361,8 +361,8 @@ Partial Public Class frmApp
             cmd.ExecuteNonQuery()
             ' The range includes both ends by calendar date and counts appointments per doctor,
             ' status and date.
-            Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToShortDateString _
-                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToShortDateString & " # group by emp.empid,s.Status,app.app_date_modified"
+            Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) _
+                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " # group by emp.empid,s.Status,app.app_date_modified"
             cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
 
@@ -371,8 +371,8 @@ Partial Public Class frmApp
             Gd_Report = ReportsType.GRDoctorApp
             frmReport.Show()
         Catch ex As Exception
-            Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToShortDateString _
-                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToShortDateString & " # group by emp.empid,s.Status,app.app_date_modified"
+            Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) _
+                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " # group by emp.empid,s.Status,app.app_date_modified"
             cmd.CommandText = Sql
             cmd.ExecuteNonQuery()
 
@@ -402,8 +402,8 @@ Partial Public Class frmApp
                     Sql = "drop view App_OneDoc "
                     cmd.CommandText = Sql
                     cmd.ExecuteNonQuery()
-                    Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToShortDateString _
-                            & " # and (app.app_date_modified) <= #" & DtTo.Value.ToShortDateString & " # and emp.empid = " & GetItemData(cmbdoc, -1) & " group by emp.empid,s.Status,app.app_date_modified"
+                    Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) _
+                            & " # and (app.app_date_modified) <= #" & DtTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " # and emp.empid = " & GetItemData(cmbdoc, -1) & " group by emp.empid,s.Status,app.app_date_modified"
                     cmd.CommandText = Sql
                     cmd.ExecuteNonQuery()
                     Gs_SelectionFormula = ""
@@ -415,8 +415,8 @@ Partial Public Class frmApp
                     frmReport.rptViewer.ShowGotoPageButton = False
                     frmReport.Show()
                 Catch ex As Exception
-                    Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToShortDateString _
-                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToShortDateString & " # and emp.empid = " & GetItemData(cmbdoc, -1) & " group by emp.empid,s.Status,app.app_date_modified"
+                    Sql = "create view App_OneDoc as SELECT emp.empid as D_name,s.Status,app.app_date_modified, Count(app.app_patientId) AS CountOfapp_patientId From (App_Status as s inner join appointments as app on s.StatusId=app.app_status)inner join EMPLOYEES as emp on app.app_doctor=emp.empId WHERE(app.app_date_modified) >= #" & DTFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) _
+                    & " # and (app.app_date_modified) <= #" & DtTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " # and emp.empid = " & GetItemData(cmbdoc, -1) & " group by emp.empid,s.Status,app.app_date_modified"
                     cmd.CommandText = Sql
                     cmd.ExecuteNonQuery()
                     Gs_SelectionFormula = ""
