@@ -259,8 +259,7 @@ Partial Public Class frmInvoice
     End Sub
 
     Private Sub TxtInv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtInv.TextChanged
-        Me.TxtBalanceB.Text = Val(TxtInv.Text) - Val(TxtInsPaid.Text)
-        Me.TxtBalanceB.Text = Val(TxtInv.Text) - Val(TxtPpaid.Text)
+        Me.TxtBalanceB.Text = Val(TxtInv.Text) - Val(TxtInsPaid.Text) - Val(TxtPpaid.Text)
         Me.txtBalance.Text = Me.TxtBalanceB.Text
     End Sub
 
@@ -413,7 +412,11 @@ Partial Public Class frmInvoice
 
 
                 State()
-                Sql = "Select * from Invoices where Inv_PetId=" & GetItemData(Me.cmbPatient)
+                If invid = 0 Then
+                    Sql = "SELECT sum(Inv_Balance) as Inv_Balance from Invoices where inv_id in " & x
+                Else
+                    Sql = "SELECT sum(Inv_Balance) as Inv_Balance from Invoices where inv_id = " & invid
+                End If
                 cmd.CommandText = Sql
                 Dr = cmd.ExecuteReader
                 Dr.Read()
