@@ -300,9 +300,9 @@ Partial Public Class frmInvoice
             Spec = GetItemData(cmbgraphspec, -1)
             Tret = GetItemData(cmbSearTreatment, -1)
 
-            ' ToShortDateString follows the current culture, unlike the DateFormate pattern used
-            ' by the other graphs.
-            DateF = "where   DEPARTMENTS.deptId=" & GetItemData(cmbgraphspec, -1) & " and inv_treatments.inv_treatid=" & Tret & " and Cl_Inv_View.inv_date >= #" & dtpFrom.Value.ToShortDateString & "# and Cl_Inv_View.inv_date <= #" & dtpTo.Value.ToShortDateString & "#"
+            ' The dates are written month-first with the invariant culture, whatever the current
+            ' culture is.
+            DateF = "where   DEPARTMENTS.deptId=" & GetItemData(cmbgraphspec, -1) & " and inv_treatments.inv_treatid=" & Tret & " and Cl_Inv_View.inv_date >= #" & dtpFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Cl_Inv_View.inv_date <= #" & dtpTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
 
             ' The Ds column joins month and year, so March becomes "3/" followed by the four-digit
             ' year. Rows are grouped per invoice date, not per month.
