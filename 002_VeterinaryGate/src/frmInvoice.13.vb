@@ -37,7 +37,7 @@ Partial Public Class frmInvoice
         price = 0
 
         Dim Im As Integer
-        Im = Trim(TxtAmount.Text)
+        Im = Val(Trim(TxtAmount.Text))
         Dim All_Quantity As Integer
         All_Quantity = 0
         Dim Save As Boolean = True
@@ -92,7 +92,7 @@ Partial Public Class frmInvoice
             cmd.CommandText = RMadule.Sql
             Dr = cmd.ExecuteReader
             If Dr.Read Then
-                Quantity_new = Dr.Item("quantity")
+                Quantity_new = IIf(IsDBNull(Dr.Item("quantity")), 0, Dr.Item("quantity"))
                 Dr.Close()
                 '2-Update products table
                 RMadule.Sql = "Update Products Set Quantity =  " & Quantity_new & " where Product_Id=" & ProductID
