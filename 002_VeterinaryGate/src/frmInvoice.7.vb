@@ -316,7 +316,7 @@ Partial Public Class frmInvoice
         LoadOthers = 1
         ' Setting the speciality raises TxtSpeciality_TextChanged when the text changes, which
         ' reloads treatments and clears the fees.
-        TxtSpeciality.Text = Dr.Item("dept_name")
+        If Dr.HasRows Then TxtSpeciality.Text = Dr.Item("dept_name")
         Dr.Close()
         PnlPrice.Visible = False
 
