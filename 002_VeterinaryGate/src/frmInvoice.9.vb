@@ -13,7 +13,7 @@ Partial Public Class frmInvoice
             Exit Sub
         End If
 
-        Dim TempAmount As Integer
+        Dim TempAmount As Double
         Dim i As Integer
         Dim ChExist As Boolean = False
 
@@ -59,13 +59,14 @@ Partial Public Class frmInvoice
         If rs1 = True Then
             Try
                 ' While editing, the current invoice id is kept; otherwise the draft takes the
-                ' highest id in invoices.
+                ' id after the highest in invoices.
                 If cmdEdit.Enabled = True Then
                     inv_ID = inv_ID
                 Else
                     Sql = "Select max(inv_id) from invoices"
                     cmd.CommandText = Sql
                     inv_ID = cmd.ExecuteScalar
+                    inv_ID = inv_ID + 1
                 End If
             Catch ex As InvalidCastException
                 inv_ID = 0
@@ -289,7 +290,7 @@ Partial Public Class frmInvoice
 
         Else
             Amount = Amount - Val(TxtQTY.Text)
-            total = Val(TxtQTY.Text) * Prices
+            total = Amount * Prices
             txtFees.Text = CDbl(txtFees.Text) - CDbl(CStr(total))
             Sql = "Update TeMP_Treate set inv_qty=" & Amount & ",Amount= " & total & " where Id=" & Temp_ID
             cmd.CommandText = Sql
@@ -303,10 +304,14 @@ Partial Public Class frmInvoice
         Temp_ID = 0
         PnlQty.Visible = False
         TxtQTY.Text = ""
-        State()
-        Sql = "Select Sum(Amount) from TeMP_Treate"
-        cmd.CommandText = Sql
-        txtFees.Text = cmd.ExecuteScalar()
+        Try
+            State()
+            Sql = "Select Sum(Amount) from TeMP_Treate"
+            cmd.CommandText = Sql
+            txtFees.Text = cmd.ExecuteScalar()
+        Catch ex As Exception
+            txtFees.Text = 0
+        End Try
     End Sub
 
     Private Sub AddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddAll.Click
@@ -327,7 +332,7 @@ Partial Public Class frmInvoice
         ' Only indexes 1 to Count-2 are added; the first and last combo entries are skipped.
         For i = 0 To CmbTreat.Items.Count() - 2
             If i = 0 Then Continue For
-            Dim TotalAmount, NUM, ID As Integer
+            Dim TotalAmount As Double, NUM, ID As Integer
             Dim newInv As Boolean
             TotalAmount = 0
             NUM = 0
