@@ -118,7 +118,7 @@ Partial Public Class frmPatFile
             ' Runs before any insert, so a repeated file number leaves no owner or pet rows
             ' behind. Quotes are doubled so that a number containing an apostrophe still matches
             ' itself.
-            cmd.CommandText = "select Pet_File from Pet_Details where Pet_File='" & Replace(txtFile.Text, "'", "''") & "'"
+            cmd.CommandText = "select Pet_File from Pet_Details where Pet_File='" & Replace(Trim(txtFile.Text), "'", "''") & "'"
             Dr = cmd.ExecuteReader()
             If Dr.Read Then
                 MsgBox("The Animal File # already exists", MsgBoxStyle.Information, msgTitle)
@@ -197,7 +197,7 @@ Partial Public Class frmPatFile
             ' pet row is linked to it through Pet_Owner_Id.
             PatID = CInt(cmd.ExecuteScalar)
             Dim Disease_id As Integer = 0
-            ' Pet_File is stored trimmed, while the duplicate check above compares the untrimmed
+            ' Pet_File is stored trimmed, and the duplicate check above compares the same trimmed
             ' text.
             cmd.CommandText = "insert into Pet_Details(Pet_Owner_Id,Pet_Name,Pet_Number,Pet_Ins_Co,Pet_Ins_Number,Pet_Provider,Pet_Doctor,Pet_File,Pet_Disease,Type_Id,Pet_Breed,Pet_Sex,Pet_SilcScreen,Pet_Iamage,Pet_DBO,Pet_Sex_Status)values(" & PatID & ",'" & Replace(Trim(TXTPetName.Text), "'", "''") & "','" & Replace(Trim(TXTPetNumber.Text), "'", "''") & "'," & GetItemData(cmbInsurance) & ",'" & Replace(Trim(txtInsurance.Text), "'", "''") & "'," & GetItemData(cmbGroup) & ",'" & GetItemData(cmbDoctor) & "','" & Replace(Trim(txtFile.Text), "'", "''") & "','" & Pet_Disease & "'," & GetItemData(CmbPetType) & "," & GetItemData(cmbGenitic) & "," & GetItemData(CmbPetSex) & ",'" & Replace(TxtSilcScreen.Text, "'", "''") & "','" & Replace(ImagePath, "'", "''") & "','" & Format(dtpBirth.Value, LocalFormat) & "'," & GetItemData(CmbSexStatus) & ")"
             cmd.ExecuteNonQuery()
@@ -226,6 +226,7 @@ Partial Public Class frmPatFile
             clearME()
             gridView()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, msgTitle)
         End Try
 
     End Sub
@@ -337,6 +338,7 @@ Partial Public Class frmPatFile
             clearME()
             gridView()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, msgTitle)
         End Try
 
 
