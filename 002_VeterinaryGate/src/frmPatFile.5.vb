@@ -7,15 +7,15 @@ Partial Public Class frmPatFile
     ''' </summary>
     Private Sub cmdUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpload.Click
         ClearI = 0
-        ofdPatientPhoto.ShowDialog()
+        If ofdPatientPhoto.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         Dim X As Object
         Dim i1 As String
         Try
             Path = ""
             ' Paths are split at "\" below, so the dialog's "/" are turned into "\" first.
             ImagePath = Replace(ofdPatientPhoto.FileName, "/", "\")
-            ' FileName stays empty when the dialog is cancelled, so this exit is what handles
-            ' Cancel, since the ShowDialog result is never checked.
+            ' An empty FileName also ends here, so no photo or path is applied without a chosen
+            ' file.
             If ImagePath = "" Then Exit Sub
             ' Substring keeps the leading backslash, so imgname is like "\rex.jpg" and is appended
             ' straight after "Images\PatPhoto" below.
@@ -295,6 +295,11 @@ Partial Public Class frmPatFile
                     cmd.ExecuteNonQuery()
                     n += 1
                 End While
+
+                State()
+                Sql = "delete * from invoices where inv_patientId = " & patientId
+                cmd.CommandText = Sql
+                cmd.ExecuteNonQuery()
 
                 State()
                 Sql = "delete from Patient_Details where patientId=" & patientId
