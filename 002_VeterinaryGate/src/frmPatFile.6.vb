@@ -44,7 +44,7 @@ Partial Public Class frmPatFile
                     If SCond = "" Then
                         SCond = "where patient_firstname = '" & PatFirstName & "' and patient_lastname = '" & PatLName & "' "
                     Else
-                        SCond = SCond & " and patient_firstname = '" & PatFirstName & "' and patient_lastname = '" & PatLName & " '"
+                        SCond = SCond & " and patient_firstname = '" & PatFirstName & "' and patient_lastname = '" & PatLName & "' "
                     End If
                 End If
             End If
