@@ -89,7 +89,8 @@ Partial Public Class frmPatFile
                     .Columns(7).Visible = False
                 End With
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical, msgTitle)
+                Exit Sub
             End Try
         Else
             ' In animal mode an empty search returns without touching SEPetId or SEOwnerId.
