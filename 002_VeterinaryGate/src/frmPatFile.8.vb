@@ -60,7 +60,7 @@ Partial Public Class frmPatFile
                     ' If the first entry is 0, every item starts checked. Otherwise every item
                     ' starts unchecked and only the listed entries are checked. For example, "3,7"
                     ' clears all items, then passes 3 and 7 to CheckItem.
-                    If ValArr(0) = 0 Then
+                    If Trim(ValArr(0)) <> "" AndAlso ValArr(0) = 0 Then
                         blnVal = True
                     Else
                         blnVal = False
@@ -89,7 +89,7 @@ Partial Public Class frmPatFile
                 dtpBirth.Value = IIf(IsDBNull(.Rows(CurRow).Cells(15).Value), Now(), .Rows(CurRow).Cells(15).Value)
                 ApplyFormat(dtpBirth)
                 GroupBox3.Text = "Animal Photo"
-                pbPatient.ImageLocation = imageCell
+                If Not imageCell = "0" Then pbPatient.ImageLocation = imageCell
                 cmdPriPatient.Text = "Print Animal"
                 LoadCmbGroupBy(1)
 
@@ -115,7 +115,7 @@ Partial Public Class frmPatFile
         S = ""
         ' Only the first-time call (First = 0) filters by birth date range. The # delimiters mark
         ' date literals in the Access SQL dialect.
-        If First = 0 Then wCond = " Pet_Details.Pet_DBO >=#" & Dtfrom.Value.ToShortDateString & "# and Pet_Details.Pet_DBO <=#" & Dtto.Value.ToShortDateString & "#"
+        If First = 0 Then wCond = " Pet_Details.Pet_DBO >=#" & Dtfrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# and Pet_Details.Pet_DBO <=#" & Dtto.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
         If Not Trim(txtSePatient.Text) = "" Then
             ' The animal filter applies only when search text is entered and an owner is loaded.
             If Not patientId = 0 Then
