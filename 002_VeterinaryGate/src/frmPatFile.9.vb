@@ -19,7 +19,7 @@ Partial Public Class frmPatFile
 
             ' The new id is the current maximum plus one, e.g. a maximum of 7 gives 8. The id is
             ' built into the SQL text while the name goes in as a parameter.
-            Dim id As Integer = cmd.ExecuteScalar
+            Dim id As Integer = Val(cmd.ExecuteScalar.ToString)
             Dim nextId As Integer = id + 1
 
             State()
@@ -122,7 +122,7 @@ Partial Public Class frmPatFile
             Sql = "Select Max(locationId) From PATIENT_NATIONALITY"
             cmd.CommandText = Sql
 
-            Dim id As Integer = cmd.ExecuteScalar
+            Dim id As Integer = Val(cmd.ExecuteScalar.ToString)
             Dim nextId As Integer = id + 1
 
             State()
