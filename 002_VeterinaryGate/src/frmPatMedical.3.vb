@@ -89,9 +89,8 @@ Partial Public Class frmPatMedical
             ' "X, X".
             Sql = "SELECT Max(Invoices.inv_id) AS MaxOfinv_id, inv_treatments.inv_treatid, Treatments.treat_name, Invoices.inv_patientid, inv_treatments.inv_qty FROM (inv_treatments INNER JOIN Invoices ON inv_treatments.inv_id = Invoices.inv_id) INNER JOIN Treatments ON inv_treatments.inv_treatid = Treatments.treatId "
             ' Only invoices dated today match. The date is written between # marks as a date
-            ' literal, so the text from ToShortDateString must be one the database can parse as a
-            ' date.
-            Sql = Sql & " where Invoices.inv_patientid = " & patientId & " and invoices.inv_date=#" & Date.Today.ToShortDateString & "#"
+            ' literal, so it is written month-first, the order the database reads such a literal.
+            Sql = Sql & " where Invoices.inv_patientid = " & patientId & " and invoices.inv_date=#" & Date.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
             Sql = Sql + " GROUP BY inv_treatments.inv_treatid, Treatments.treat_name, Invoices.inv_patientid, inv_treatments.inv_qty"
             cmd.CommandText = Sql
             State()
@@ -116,12 +115,11 @@ Partial Public Class frmPatMedical
             Dr.Close()
             'Get lastest prescription
             txtPrescri.Text = ""
-            ' Because rxId is also in GROUP BY, every RX row is its own group and Max(rxId) equals
-            ' rxId, so all of this animal's prescriptions come back, in no set order, and are
-            ' joined with commas below.
-            Sql = "SELECT Max(rxId) AS MaxOfpres_id,rx_pres from rx"
+            ' Only the row with the highest rxId comes back, so the loop below shows that one
+            ' prescription.
+            Sql = "SELECT TOP 1 rxId AS MaxOfpres_id,rx_pres from rx"
             Sql = Sql & " where rx_patient= " & patientId
-            Sql = Sql + " GROUP BY rxId, rx_pres"
+            Sql = Sql + " ORDER BY rxId DESC"
             cmd.CommandText = Sql
             State()
 
