@@ -144,27 +144,27 @@ Partial Public Class frmPatMedical
             ' picks the operator: 1 "=", 2 ">", 3 "<". Index 0 in either combo adds no condition.
             ' For example, weight with ">" and 12.5 gives "rx_weight >12.5".
             If Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 1 Then
-                ' CDbl throws on text that is not a number. Only the blood type branch accepts
+                ' Text that is not a number matches no rows. Only the blood type branch accepts
                 ' free text.
-                If wCond = "" Then wCond = "rx_weight=" & CDbl(txtsevalue.Text) Else wCond = wCond & " and rx_weight=" & CDbl(txtsevalue.Text)
+                If wCond = "" Then wCond = "rx_weight=" & VitalNumber(txtsevalue.Text) Else wCond = wCond & " and rx_weight=" & VitalNumber(txtsevalue.Text)
             ElseIf Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 2 Then
-                If wCond = "" Then : wCond = "rx_weight >" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_weight >" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_weight >" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_weight >" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 1 And cmblogical.SelectedIndex = 3 Then
-                If wCond = "" Then : wCond = "rx_weight <" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_weight <" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_weight <" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_weight <" & VitalNumber(txtsevalue.Text) : End If
 
             ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 1 Then
-                If wCond = "" Then : wCond = "rx_height=" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_height=" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_height=" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_height=" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 2 Then
-                If wCond = "" Then : wCond = "rx_height >" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_height >" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_height >" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_height >" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 2 And cmblogical.SelectedIndex = 3 Then
-                If wCond = "" Then : wCond = "rx_height <" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_height <" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_height <" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_height <" & VitalNumber(txtsevalue.Text) : End If
 
             ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 1 Then
-                If wCond = "" Then : wCond = "rx_pulse=" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse=" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_pulse=" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse=" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 2 Then
-                If wCond = "" Then : wCond = "rx_pulse >" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse >" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_pulse >" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse >" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 3 And cmblogical.SelectedIndex = 3 Then
-                If wCond = "" Then : wCond = "rx_pulse <" & CDbl(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse <" & CDbl(txtsevalue.Text) : End If
+                If wCond = "" Then : wCond = "rx_pulse <" & VitalNumber(txtsevalue.Text) : Else : wCond = wCond & " and rx_pulse <" & VitalNumber(txtsevalue.Text) : End If
             ElseIf Cmbvitals.SelectedIndex = 4 Then
                 If wCond = "" Then : wCond = "patient_details.patient_Blood='" & Replace(txtsevalue.Text, "'", "''") & "'" : Else : wCond = wCond & " and patient_details.patient_Blood='" & Replace(txtsevalue.Text, "'", "''") & "'" : End If
             End If
@@ -260,6 +260,7 @@ Partial Public Class frmPatMedical
         cmbSeDoctor.SelectedIndex = 0
         cmdEdit.Enabled = True
         Dim DisplayImage As Object = True
+        Dim rowLoaded As Boolean = True
         Try
             With gridPatMed
                 Dim gridrow As Int16 = .CurrentCell.RowIndex
@@ -288,16 +289,24 @@ Partial Public Class frmPatMedical
             Gs_SelectionFormula = "{PATIENT_DETAILS.patientId}=" & patientId & " And {Rx.rxid}=" & rxId
         Catch ex As Exception
             DisplayImage = False
+            rowLoaded = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
         End Try
-        ' These lines run whether or not loading the row succeeded, so the buttons end in the same
-        ' state either way.
+        ' These lines run whether or not loading the row succeeded. Edit and Delete are enabled
+        ' only when it succeeded.
         DisplayImage = False
         PnlPatient.Visible = False
         Label29.Visible = True : cmdEdit.Enabled = True
         cmdDelete.Enabled = True
         FormValidate(Me)
+        If Not rowLoaded Then cmdEdit.Enabled = False : cmdDelete.Enabled = False
         ' Save is disabled after FormValidate, so it stays off whatever FormValidate sets for the
         ' form's controls.
         cmdSave.Enabled = False
     End Sub
+    Private Function VitalNumber(ByVal text As String) As String
+        Dim d As Double
+        If Not Double.TryParse(text, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, d) Then Return "NULL"
+        Return d.ToString(System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 End Class
