@@ -88,15 +88,15 @@ Partial Public Class frmPatMedical
         End If
 
         ' Blank boxes are stored as 0, so a stored 0 cannot be told apart from an empty entry.
-        ' Other text goes through Visual Basic's String-to-Double conversion, which follows the
-        ' current culture and throws on non-numeric text, unlike the Val used when editing.
-        If Trim(txtWeight.Text) = "" Then Weigth = 0 Else Weigth = Trim(txtWeight.Text)
-        If Trim(txtheight.Text) = "" Then height = 0 Else height = Trim(txtheight.Text)
-        If Trim(txtPulse.Text) = "" Then Pulse = 0 Else Pulse = Trim(txtPulse.Text)
-        If Trim(txtRespiration.Text) = "" Then Respiration = 0 Else Respiration = Trim(txtRespiration.Text)
-        If Trim(txtBPSys.Text) = "" Then Systolic = 0 Else Systolic = Trim(txtBPSys.Text)
-        If Trim(txtBPDias.Text) = "" Then Diastolic = 0 Else Diastolic = Trim(txtBPDias.Text)
-        If Trim(txtTemp.Text) = "" Then Temp = 0 Else Temp = Trim(txtTemp.Text)
+        ' Other text goes through Val, as when editing, which reads only the leading number and
+        ' gives 0 for non-numeric text.
+        If Trim(txtWeight.Text) = "" Then Weigth = 0 Else Weigth = Val(Trim(txtWeight.Text))
+        If Trim(txtheight.Text) = "" Then height = 0 Else height = Val(Trim(txtheight.Text))
+        If Trim(txtPulse.Text) = "" Then Pulse = 0 Else Pulse = Val(Trim(txtPulse.Text))
+        If Trim(txtRespiration.Text) = "" Then Respiration = 0 Else Respiration = Val(Trim(txtRespiration.Text))
+        If Trim(txtBPSys.Text) = "" Then Systolic = 0 Else Systolic = Val(Trim(txtBPSys.Text))
+        If Trim(txtBPDias.Text) = "" Then Diastolic = 0 Else Diastolic = Val(Trim(txtBPDias.Text))
+        If Trim(txtTemp.Text) = "" Then Temp = 0 Else Temp = Val(Trim(txtTemp.Text))
         ' Unit flags are 0 when rbC, rbK or RDcm is checked and 1 otherwise. gridViewVis_CellClick
         ' reads them back with the same mapping, so both places must change together.
         If rbC.Checked = True Then tempchk = 0 Else tempchk = 1
@@ -133,13 +133,13 @@ Partial Public Class frmPatMedical
         "'" & GetItemData(cmbPatient, -1) & "'" & "," & _
         "'" & GetItemData(cmbDoctor, -1) & "'" & "," & _
         "'" & Format$(dtpDate.Value, RMadule.LocalFormat) & "'" & "," & _
-        Weigth & "," & _
-        height & "," & _
-        Pulse & "," & _
-        Respiration & "," & _
-        Systolic & "," & _
-        Diastolic & "," & _
-        Temp & "," & _
+        Weigth.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        height.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        Pulse.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        Respiration.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        Systolic.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        Diastolic.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
+        Temp.ToString(System.Globalization.CultureInfo.InvariantCulture) & "," & _
         tempchk & "," & _
         "?," & _
         "?," & _
