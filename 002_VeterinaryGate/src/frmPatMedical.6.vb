@@ -108,8 +108,9 @@ Partial Public Class frmPatMedical
                 Sql = "select patientId from PATIENT_DETAILS where PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname ='" & Replace(txtsearchname.Text, "'", "''") & "'"
                 cmd.CommandText = Sql
                 Dr = cmd.ExecuteReader
-                Dr.Read()
-                Pat = Dr.Item("patientId")
+                If Dr.Read() Then
+                    Pat = Dr.Item("patientId")
+                End If
                 Dr.Close()
                 Gs_SelectionFormula = "{rx.rx_pet}=" & Pat
             Else
@@ -279,9 +280,9 @@ Partial Public Class frmPatMedical
         With Gridsepat
             .Columns(0).Visible = False
 
-            .Columns(1).HeaderCell.Value = "Animal Name"
-            .Columns(3).HeaderCell.Value = "Owner Mobile"
-            .Columns(4).HeaderCell.Value = "Animal File#"
+            .Columns(1).HeaderCell.Value = "Owner Name"
+            .Columns(3).HeaderCell.Value = "Owner Phone"
+            .Columns(4).HeaderCell.Value = "Owner Mobile"
             .Columns(5).Visible = False
             .Columns(6).Visible = False
         End With
@@ -519,8 +520,8 @@ Partial Public Class frmPatMedical
                 ' cmbrec selections.
                 grdpatient.DataSource = PatientSearch(isNum, cmbpn.SelectedIndex, cmbrec.SelectedIndex, Trim(Txtpatient.Text))
 
-                ' This block expects at least eight columns. With fewer, the indexing throws, the
-                ' Catch swallows the exception, and the panel is still shown below.
+                ' This block expects at least eight columns. With fewer, the indexing throws, and
+                ' the Catch tells the error and leaves before the panel is shown.
                 With grdpatient
                     .Columns(0).Visible = False
                     .Columns(1).HeaderCell.Value = "Owner Name"
@@ -536,10 +537,11 @@ Partial Public Class frmPatMedical
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
+            Exit Sub
         End Try
 
-        ' This runs after a successful search and also after a caught exception, but not after
-        ' blank text.
+        ' This runs only after a successful search.
         grdpatient.Visible = True
         PnlPatient.Visible = True
         Label29.Visible = True
