@@ -126,6 +126,7 @@ Partial Public Class frmPatMedical
                 LoadCombo(cmbPatient, "PET_DETAILS", "select Pet_ID as code,Pet_Name as name from PET_DETAILS where Pet_Doctor in (" & allEmp & ") and Pet_Owner_Id = " & patientId & " order by Pet_Name", "-Select-", 0)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
         End Try
     End Sub
 
@@ -138,14 +139,14 @@ Partial Public Class frmPatMedical
     End Sub
 
     ''' <summary>
-    ''' Runs the search for the TxtSePatient panel. With empty text it only resets patientId and
+    ''' Runs the search for the TxtSePatient panel. With empty text it only resets SepatientId and
     ''' returns, so the panel is not shown.
     ''' </summary>
     Private Sub PASESR1()
         Dim IsNum As Boolean = False
         Try
             If Trim(TxtSePatient.Text) = "" Then
-                patientId = 0
+                SepatientId = 0
                 Return
             Else
                 ' Text that IsNumeric accepts, such as "0123", is passed as a numeric search.
@@ -168,9 +169,11 @@ Partial Public Class frmPatMedical
                 End With
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
+            Return
         End Try
-        ' These lines sit after the Catch, so the panel appears even when the search above failed.
+        ' These lines sit after the Catch, which returns early, so the panel appears only when the
+        ' search above succeeded.
         GrdSePatient.Visible = True
         PnlSePatient.Visible = True
         PicSeClose.Visible = True
@@ -284,6 +287,7 @@ Partial Public Class frmPatMedical
                 LoadCombo(cmbsepet, "PET_DETAILS", "select Pet_ID as code,Pet_Name as name from PET_DETAILS where Pet_Doctor in (" & allEmp & ") and Pet_Owner_Id = " & SepatientId & " order by Pet_Name", "-Select-", 0)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
         End Try
     End Sub
 
