@@ -6,8 +6,8 @@ Partial Public Class frmTreatment
 
     ''' <summary>
     ''' Loads the clicked row into the editor by fixed column position, so these indexes must follow
-    ''' the grid's column order. Any exception ends the loading quietly, and the checkbox and button
-    ''' code after the Try still runs on whatever was filled.
+    ''' the grid's column order. Any exception ends the loading with a message and leaves Edit
+    ''' disabled; Delete still works on the row's id.
     ''' </summary>
     Private Sub gridTreatment_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gridTreatment.CellClick
         Dim chk As Boolean = True
@@ -34,9 +34,9 @@ Partial Public Class frmTreatment
                         FileNoType = 0      ''fileNoNone
                         Gs_Menu_File_Prefix = ""
                     End If
-                    ' The code box can be typed into only when numbering is FileNoNone. Any other
+                    ' The code box can be typed into only when numbering is FileNoManual. Any other
                     ' type gets a generated code.
-                    Txtcode.Enabled = FileNoType = MainModule.FileNoType.FileNoNone
+                    Txtcode.Enabled = FileNoType = MainModule.FileNoType.FileNoManual
                     Txtcode.Text = Gfn_GenerateFileNo("Treatments", "Code", FileNoType, Gs_Menu_File_Prefix)
                 End If
 
@@ -180,8 +180,12 @@ Partial Public Class frmTreatment
 
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, msgTitle)
+            cmdEdit.Enabled = False
+            cmdDelete.Enabled = AR_Delete
+            Exit Sub
         End Try
-        ' Runs even after a failed load. The box is ticked when either value is neither blank nor
+        ' Runs only after a successful load. The box is ticked when either value is neither blank nor
         ' exactly "0", so "0.00" counts as set.
         If (Trim(txtInsPrice.Text) = "" Or Trim(txtInsPrice.Text) = "0") And (Trim(txtInsPercent.Text) = "" Or Trim(txtInsPercent.Text) = "0") Then
             cbInsPrice.Checked = False
