@@ -92,9 +92,8 @@ Partial Public Class frmTreatment
                                 End If
                                 Err.Clear()
                             Case 1
-                                ' Nothing equals 0 for an Integer, so selecting the first entry is
-                                ' reported as no selection.
-                                If cmbLab.SelectedIndex = Nothing Then
+                                ' Index 0 is the "-Select-" entry and -1 means that nothing is selected.
+                                If cmbLab.SelectedIndex <= 0 Then
                                     Err.SetError(cmbLab, "Select an Item")
                                     Exit Sub
                                 Else
@@ -102,7 +101,7 @@ Partial Public Class frmTreatment
                                 End If
                                 Err.Clear()
                             Case 2
-                                If cmbVaccination.SelectedIndex = Nothing Then
+                                If cmbVaccination.SelectedIndex <= 0 Then
                                     Err.SetError(cmbVaccination, "Select an Item")
                                     Exit Sub
                                 Else
@@ -110,7 +109,7 @@ Partial Public Class frmTreatment
                                 End If
                                 Err.Clear()
                             Case 3
-                                If CmbProduct.SelectedIndex = Nothing Then
+                                If CmbProduct.SelectedIndex <= 0 Then
                                     Err.SetError(CmbProduct, "Select an Item")
                                     Exit Sub
                                 Else
@@ -373,8 +372,7 @@ Partial Public Class frmTreatment
                         ' The insurer links are replaced only when insurance pricing is ticked,
                         ' and the company links only when group pricing is ticked. With a box
                         ' unticked, the existing Treate_Insurance or Treate_Company rows for this
-                        ' treatment are left as they are. With both unticked, neither table is
-                        ' touched.
+                        ' treatment are removed.
                         If cbGroups.Checked = True And cbInsPrice.Checked = True Then
 
                             Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
@@ -396,6 +394,9 @@ Partial Public Class frmTreatment
                             Next
 
                         ElseIf cbGroups.Checked = True And cbInsPrice.Checked = False Then
+                            Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
+                            cmd.CommandText = Sql
+                            cmd.ExecuteNonQuery()
 
                             Sql = "delete from Treate_Company where treate_Id=" & treatmentID
                             cmd.CommandText = Sql
@@ -407,6 +408,9 @@ Partial Public Class frmTreatment
                             Next
 
                         ElseIf cbGroups.Checked = False And cbInsPrice.Checked = True Then
+                            Sql = "delete from Treate_Company where treate_Id=" & treatmentID
+                            cmd.CommandText = Sql
+                            cmd.ExecuteNonQuery()
 
                             Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
                             cmd.CommandText = Sql
@@ -419,6 +423,12 @@ Partial Public Class frmTreatment
 
 
                         ElseIf cbGroups.Checked = False And cbInsPrice.Checked = False Then
+                            Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
+                            cmd.CommandText = Sql
+                            cmd.ExecuteNonQuery()
+                            Sql = "delete from Treate_Company where treate_Id=" & treatmentID
+                            cmd.CommandText = Sql
+                            cmd.ExecuteNonQuery()
 
                         End If
                         If Trim(txtPrice.Text) = vbNullString Then
@@ -464,7 +474,7 @@ Partial Public Class frmTreatment
                         "inscompany = '" & insIds & "',insPrice = @InsPrice,insPercent = @InsPercent," & _
                         "insAll = '" & Trim(InsAll) & "',gropCo = '" & GroupId & "',gropPrice = @GroupPrice," & _
                         "groupPercent = @GroupPercent,groupAll = '" & gropurAll & "',T_S_Id ='" & Mid(Specid, 1, Specid.Length - 1) & _
-                            "',Code=@TreatCode, Ins=" & ProductCost & ",Grp=" & GRoupPrice & ",Charge_Id=" & ChargeId & _
+                            "',Code=@TreatCode, Ins=" & ProductCost.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",Grp=" & GRoupPrice.ToString(System.Globalization.CultureInfo.InvariantCulture) & ",Charge_Id=" & ChargeId & _
                         ",Lab_Id=" & LabId & ",Vaccination_Id=" & VacId & _
                         ",Product_Id=" & ProdId & ""
 
