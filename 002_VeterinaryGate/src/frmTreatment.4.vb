@@ -131,8 +131,8 @@ Partial Public Class frmTreatment
                     Err.Clear()
                 End If
             Case 1
-                ' Index 0 of these combos counts as no selection.
-                If cmbLab.SelectedIndex = 0 Then
+                ' Index 0 of these combos, or -1, counts as no selection.
+                If cmbLab.SelectedIndex <= 0 Then
                     Err.SetError(cmbLab, "Select an Item")
                     Exit Sub
                 Else
@@ -140,7 +140,7 @@ Partial Public Class frmTreatment
                     Err.Clear()
                 End If
             Case 2
-                If cmbVaccination.SelectedIndex = 0 Then
+                If cmbVaccination.SelectedIndex <= 0 Then
                     Err.SetError(cmbVaccination, "Select an Item")
                     Exit Sub
                 Else
@@ -148,7 +148,7 @@ Partial Public Class frmTreatment
                     Err.Clear()
                 End If
             Case 3
-                If CmbProduct.SelectedIndex = 0 Then
+                If CmbProduct.SelectedIndex <= 0 Then
                     Err.SetError(CmbProduct, "Select an Item")
                     Exit Sub
                 Else
@@ -443,8 +443,8 @@ Partial Public Class frmTreatment
             ' stores a clean list in T_S_Id, e.g. "3,7," becomes "3,7". The check on strSpic
             ' before this point means it is never empty here.
             strsql = strsql & Mid(strSpic, 1, strSpic.Length - 1) & "',"
-            strsql = strsql & InsPrice & ","
-            strsql = strsql & GroPrice & ","
+            strsql = strsql & InsPrice.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            strsql = strsql & GroPrice.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
             strsql = strsql & Charge_Id & ","
             strsql = strsql & Lab_Id & ","
             strsql = strsql & Vaccination_Id & ","
