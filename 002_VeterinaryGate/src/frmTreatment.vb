@@ -249,8 +249,8 @@ Partial Public Class frmTreatment
             lg_File_No_Type = 0
             Gs_Menu_File_Prefix = ""
         End If
-        ' The code box is editable only when the setup type equals FileNoNone.
-        Txtcode.Enabled = lg_File_No_Type = FileNoType.FileNoNone
+        ' The code box is editable only when the setup type equals FileNoManual.
+        Txtcode.Enabled = lg_File_No_Type = FileNoType.FileNoManual
         ' The code is cleared above and then regenerated here from the Treatments.Code column and
         ' the setup prefix.
         Txtcode.Text = Gfn_GenerateFileNo("Treatments", "Code", lg_File_No_Type, Gs_Menu_File_Prefix)
