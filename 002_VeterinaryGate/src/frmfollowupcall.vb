@@ -49,7 +49,7 @@ Public Class frmfollowupcall
 
         Sql = "SELECT followup_call.follow_id, IIf(PATIENT_DETAILS.pet_owner_sp=0,PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname,PATIENT_DETAILS.patient_firstname) AS Owner, EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS provider, followup_call.follow_date, followup_call.follow_time, PATIENT_DETAILS.patient_mobile, PATIENT_DETAILS.patient_phone, followup_call.follow_Notes FROM (followup_call INNER JOIN EMPLOYEES ON followup_call.follow_doctorid = EMPLOYEES.empId) INNER JOIN PATIENT_DETAILS ON followup_call.follow_patientid = PATIENT_DETAILS.patientId "
         ' fil starts with " and " because it is appended after the fixed where clause.
-        Sql = Sql & " where EMPLOYEES.empId in (" & All_Doctors & ") and PATIENT_DETAILS.patient_doctor in (" & All_Doctors & ") and follow_date=#" & Me.Dtdate.Value.ToShortDateString & "# " & fil
+        Sql = Sql & " where EMPLOYEES.empId in (" & All_Doctors & ") and PATIENT_DETAILS.patient_doctor in (" & All_Doctors & ") and follow_date=#" & Me.Dtdate.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "# " & fil
 
         cmd.CommandText = Sql
         ad.SelectCommand = cmd
@@ -146,13 +146,13 @@ Public Class frmfollowupcall
         Else
             Err.Clear()
         End If
-        ' Dtdate.Value keeps its time of day, so the equality test below holds only when that time
-        ' is midnight, as ClearFrm sets it.
+        ' Dtdate.Value keeps its time of day, so the equality test below compares its date part
+        ' only.
         If Me.Dtdate.Value < Date.Today Then
             MsgBox("Cannot enter date befor today", MsgBoxStyle.Information, msgTitle)
             Exit Sub
         End If
-        If Me.Dtdate.Value = Date.Today Then
+        If Me.Dtdate.Value.Date = Date.Today Then
             ' dttime.Value carries a date as well as a time, so this compares the full value
             ' against now.
             If dttime.Value < Date.Now Then
@@ -160,6 +160,11 @@ Public Class frmfollowupcall
                 Exit Sub
             End If
 
+        End If
+        If Me.docid = 0 Then
+            Err.SetError(Me.cmbdoctor, "Cannot leave this Field blank")
+            Me.cmbdoctor.Focus()
+            Exit Sub
         End If
         State()
 
@@ -212,6 +217,11 @@ Public Class frmfollowupcall
             End If
 
         End If
+        If Me.docid = 0 Then
+            Err.SetError(Me.cmbdoctor, "Cannot leave this Field blank")
+            Me.cmbdoctor.Focus()
+            Exit Sub
+        End If
         State()
         Sql = "update followup_call set follow_date='" & Format(Me.Dtdate.Value, LocalFormat) _
         & "',follow_time='" & Me.dttime.Value.ToShortTimeString _
@@ -249,9 +259,10 @@ Public Class frmfollowupcall
         Me.Txtpatient.Text = ""
         Me.PnlPatient.Visible = False
         patientId = 0
+        folloid = 0
         ' Resetting the doctor fires cmbdoctor_SelectedIndexChanged, which reloads the grid.
         Me.cmbdoctor.SelectedIndex = 0
-        ' Date.Today has no time part, which the same-day checks in Save and Edit rely on.
+        ' Date.Today has no time part, which the same-day check in Edit relies on.
         Me.Dtdate.Value = Date.Today
         Me.dttime.Value = Date.Now
         Me.txtNotes.Text = ""
