@@ -177,13 +177,13 @@ Partial Public Class frmApp
 
                 If Not Dr.IsClosed Then Dr.Close()
                 D_Name = "SELECT  count(appointments.app_doctor) as Total FROM appointments where  app_status <> 3 And app_doctor= " & DocID & _
-                "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+                "  And app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
                 cmd.CommandText = D_Name
 
                 StaffOk = cmd.ExecuteScalar()
                 If Not Dr.IsClosed Then Dr.Close()
                 D_Name = "SELECT appointments.appId, appointments.app_doctor, appointments.app_time_from, appointments.app_time_to FROM appointments where app_status <> 3 And app_doctor= " & DocID & _
-                "  And app_date_modified = #" & DtPicker.Value.ToShortDateString & "#"
+                "  And app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
 
                 cmd.CommandText = D_Name
                 Dr = cmd.ExecuteReader

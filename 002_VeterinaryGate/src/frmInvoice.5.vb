@@ -215,10 +215,10 @@ Partial Public Class frmInvoice
         End If
 
         Dim DateTo, DateFrom As String
-        DateFrom = "#" & dtpFrom.Value.ToShortDateString & " 00:00:00#"
+        DateFrom = "#" & dtpFrom.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " 00:00:00#"
         ' BETWEEN is inclusive and the bounds span whole days, so a one-day range runs from
         ' midnight to 23:59:59 of that day.
-        DateTo = "#" & dtpTo.Value.ToShortDateString & " 23:59:59 # "
+        DateTo = "#" & dtpTo.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & " 23:59:59 # "
 
         If Sql3 = "" Then
 
