@@ -85,6 +85,12 @@ Public Class AppointmentTests
         f.cmdSave.PerformClick()
         Assert.Contains("This Doctor Has An Appointment with Animal,please select another time", Messages)
         Assert.Equal(1L, Scalar("select count(*) from appointments"))
+        ' A time that starts inside the booked one and ends after it is refused as well.
+        f.CmbFrom.Text = "09:15"
+        f.CmbTo.Text = "10:00"
+        f.cmdSave.PerformClick()
+        Assert.Contains("This Doctor Has An Appointment with Another Animal,please select another time", Messages)
+        Assert.Equal(1L, Scalar("select count(*) from appointments"))
         Forms.frmApp.Close()
     End Sub
 

@@ -74,6 +74,16 @@ Public Class FollowUpPhotoTests
         f.Dtdate.Value = Date.Today.AddDays(-1)
         f.cmdsave.PerformClick()
         Assert.Contains("Cannot enter date befor today", Messages)
+        ' Today with the picker still at the time it was opened, and an hour already gone.
+        f.Dtdate.Value = Date.Now
+        f.dttime.Value = Date.Now.AddHours(-1)
+        f.cmdsave.PerformClick()
+        Assert.Contains("Cannot enter time befor now", Messages)
+        ' A call without a doctor would be stored where no list shows it.
+        f.Dtdate.Value = Date.Today.AddDays(1)
+        f.cmbdoctor.SelectedIndex = 0
+        f.cmdsave.PerformClick()
+        Assert.Equal("Cannot leave this Field blank", f.Err.GetError(f.cmbdoctor))
         Assert.Equal(0L, Scalar("select count(*) from followup_call"))
         CloseMain()
     End Sub

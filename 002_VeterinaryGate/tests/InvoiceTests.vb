@@ -95,6 +95,12 @@ Public Class InvoiceTests
         Raise(frm.LBLRemove, "OnClick", EventArgs.Empty)
         Assert.Equal("80", frm.txtFees.Text)
         Assert.Equal(1, frm.GRDT.Rows(0).Cells(4).Value)
+        ' A charge added again is priced anew over its whole quantity, cents kept: 3 x 12.5.
+        frm.CmbTreat.SelectedIndex = frm.CmbTreat.FindStringExact("Blood test")
+        frm.TxtPrice.Text = "12.5"
+        frm.TxtAmount.Text = "2"
+        Raise(frm.LBLAdd, "OnClick", EventArgs.Empty)
+        Assert.Equal("87.5", frm.txtFees.Text)
         Done()
     End Sub
 

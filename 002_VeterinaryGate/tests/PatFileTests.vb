@@ -52,6 +52,13 @@ Public Class PatFileTests
         f.CmdAddPet.PerformClick()
         Assert.Equal("MAX 1", Scalar("select Pet_Name || ' ' || Pet_Owner_Id from Pet_Details where Pet_File = '" & file & "'"))
         Assert.Equal(2L, Scalar("select count(*) from Pet_Details"))
+
+        ' The owner is deleted with all that is linked with him, his invoices too.
+        Scalar("insert into Invoices (inv_patientid, Inv_PetId) values (1, 1)")
+        ClickRow(f.gridPatient, 0)
+        Answer = DialogResult.Yes
+        f.cmdDelete.PerformClick()
+        Assert.Equal(0L, Scalar("select (select count(*) from PATIENT_DETAILS) + (select count(*) from Pet_Details) + (select count(*) from Invoices)"))
         CloseMain()
     End Sub
 
