@@ -31,7 +31,7 @@ Partial Public Class frmTreatment
                         FileNoType = Dr("setup_menu_file_no")
                         Gs_Menu_File_Prefix = Dr("setup_menu_file_prefix")
                     Else
-                        FileNoType = 0      ''fileNoNone
+                        FileNoType = MainModule.FileNoType.FileNoNone
                         Gs_Menu_File_Prefix = ""
                     End If
                     ' The code box can be typed into only when numbering is FileNoManual. Any other

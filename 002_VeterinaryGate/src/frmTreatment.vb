@@ -66,7 +66,7 @@ Partial Public Class frmTreatment
             lg_File_No_Type = Dr("setup_menu_file_no")
             Gs_Menu_File_Prefix = CStr(Dr("setup_menu_file_prefix"))
         Else
-            lg_File_No_Type = 0
+            lg_File_No_Type = FileNoType.FileNoNone
             Gs_Menu_File_Prefix = ""
         End If
 
@@ -246,7 +246,7 @@ Partial Public Class frmTreatment
             lg_File_No_Type = Dr("setup_menu_file_no")
             Gs_Menu_File_Prefix = CStr(Dr("setup_menu_file_prefix"))
         Else
-            lg_File_No_Type = 0
+            lg_File_No_Type = FileNoType.FileNoNone
             Gs_Menu_File_Prefix = ""
         End If
         ' The code box is editable only when the setup type equals FileNoManual.
