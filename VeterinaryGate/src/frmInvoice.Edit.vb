@@ -246,7 +246,7 @@ ApplyPayment:
                                 ' A payment row is added only when the paid box still equals
                                 ' PayEdit.
                                 If txtPaid.Text = PayEdit Then
-                                    cmd.CommandText = "insert into inv_payments(inv_id,inv_pay_date,inv_pay_notes,inv_pay_pat,inv_pay_ins,inv_pay_modeid,inv_pay_madebyid,inv_pay_date_created,inv_pay_date_modified) values(" & inv_ID & ",#" & Format(Date.Today, LocalFormat) & "#,?," & Pt & "," & Inspt & "," & GetItemData(cmbPayMode) & ",'" & GetItemData(cmbMadeBy) & "','" & Format(Date.Today, LocalFormat) & "','" & Format(Date.Today, LocalFormat) & "')"
+                                    cmd.CommandText = "insert into inv_payments(inv_id,inv_pay_date,inv_pay_notes,inv_pay_pat,inv_pay_ins,inv_pay_modeid,inv_pay_madebyid,inv_pay_date_created,inv_pay_date_modified) values(" & inv_ID & ",#" & Date.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,?," & Pt & "," & Inspt & "," & GetItemData(cmbPayMode) & ",'" & GetItemData(cmbMadeBy) & "','" & Format(Date.Today, LocalFormat) & "','" & Format(Date.Today, LocalFormat) & "')"
                                     cmd.Parameters.Clear()
                                     cmd.Parameters.AddWithValue("@Notes", txtNotes.Text)
                                     cmd.ExecuteNonQuery()
@@ -514,7 +514,7 @@ ApplyPayment:
                 Dim Appied As Boolean = False
                 ' The first payment row carries only the patient's paid amount; the insurance
                 ' share is 0. The two ? markers are filled Notes first, then PayPat.
-                cmd.CommandText = "insert into inv_payments(inv_id,inv_pay_date,inv_pay_notes,inv_pay_pat,inv_pay_ins,inv_pay_modeid,inv_pay_madebyid,inv_pay_date_created,inv_pay_date_modified) values(" & inv_ID & ",#" & Format(Date.Today, LocalFormat) & "#,?,?" & ",0" & "," & GetItemData(cmbPayMode) & ",'" & GetItemData(cmbMadeBy) & "','" & Format(Date.Today, LocalFormat) & "','" & Format(Date.Today, LocalFormat) & "')"
+                cmd.CommandText = "insert into inv_payments(inv_id,inv_pay_date,inv_pay_notes,inv_pay_pat,inv_pay_ins,inv_pay_modeid,inv_pay_madebyid,inv_pay_date_created,inv_pay_date_modified) values(" & inv_ID & ",#" & Date.Today.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#,?,?" & ",0" & "," & GetItemData(cmbPayMode) & ",'" & GetItemData(cmbMadeBy) & "','" & Format(Date.Today, LocalFormat) & "','" & Format(Date.Today, LocalFormat) & "')"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("@Notes", txtNotes.Text)
                 cmd.Parameters.AddWithValue("@PayPat", IIf(Trim(txtPaid.Text) = "", 0, txtPaid.Text))
