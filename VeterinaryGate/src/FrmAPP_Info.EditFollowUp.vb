@@ -376,9 +376,13 @@ Partial Public Class FrmAPP_Info
         End If
         Dr.Close()
         State()
-        Strsql = "Select * from appointments where app_doctor=" & DocID & " and app_status <> 3 and app_date_modified = #" & DtPicker.Value.ToString("MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "#"
+        Strsql = "Select * from appointments where app_doctor=? and app_status <> 3 and app_date_modified = ?"
         cmd.CommandText = Strsql
+        cmd.Parameters.Clear()
+        cmd.Parameters.AddWithValue("?", DocID)
+        cmd.Parameters.AddWithValue("?", DtPicker.Value.Date)
         Dr = cmd.ExecuteReader
+        cmd.Parameters.Clear()
         If Dr.HasRows Then
             While Dr.Read()
                 Times(1) = Format(Dr("app_time_from"), "t")

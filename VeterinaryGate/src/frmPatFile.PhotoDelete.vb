@@ -296,10 +296,7 @@ Partial Public Class frmPatFile
                     n += 1
                 End While
 
-                State()
-                Sql = "delete * from invoices where inv_patientId = " & patientId
-                cmd.CommandText = Sql
-                cmd.ExecuteNonQuery()
+                RunSql("delete * from invoices where inv_patientId = ?", patientId)
 
                 State()
                 Sql = "delete from Patient_Details where patientId=" & patientId

@@ -394,9 +394,7 @@ Partial Public Class frmTreatment
                             Next
 
                         ElseIf cbGroups.Checked = True And cbInsPrice.Checked = False Then
-                            Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
-                            cmd.CommandText = Sql
-                            cmd.ExecuteNonQuery()
+                            RunSql("delete from Treate_Insurance where treate_Id=?", treatmentID)
 
                             Sql = "delete from Treate_Company where treate_Id=" & treatmentID
                             cmd.CommandText = Sql
@@ -408,9 +406,7 @@ Partial Public Class frmTreatment
                             Next
 
                         ElseIf cbGroups.Checked = False And cbInsPrice.Checked = True Then
-                            Sql = "delete from Treate_Company where treate_Id=" & treatmentID
-                            cmd.CommandText = Sql
-                            cmd.ExecuteNonQuery()
+                            RunSql("delete from Treate_Company where treate_Id=?", treatmentID)
 
                             Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
                             cmd.CommandText = Sql
@@ -423,12 +419,8 @@ Partial Public Class frmTreatment
 
 
                         ElseIf cbGroups.Checked = False And cbInsPrice.Checked = False Then
-                            Sql = "delete from Treate_Insurance where treate_Id=" & treatmentID
-                            cmd.CommandText = Sql
-                            cmd.ExecuteNonQuery()
-                            Sql = "delete from Treate_Company where treate_Id=" & treatmentID
-                            cmd.CommandText = Sql
-                            cmd.ExecuteNonQuery()
+                            RunSql("delete from Treate_Insurance where treate_Id=?", treatmentID)
+                            RunSql("delete from Treate_Company where treate_Id=?", treatmentID)
 
                         End If
                         If Trim(txtPrice.Text) = vbNullString Then
