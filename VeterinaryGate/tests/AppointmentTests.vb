@@ -91,6 +91,18 @@ Public Class AppointmentTests
         f.cmdSave.PerformClick()
         Assert.Contains("This Doctor Has An Appointment with Another Animal,please select another time", Messages)
         Assert.Equal(1L, Scalar("select count(*) from appointments"))
+
+        ' Tom at 10:00; a follow-up of Rex's visit at that time is refused for the doctor.
+        f.CmbFrom.Text = "10:00"
+        f.CmbTo.Text = "10:30"
+        f.cmdSave.PerformClick()
+        Click(g, 3, 1)
+        f = Forms.FrmAPP_Info
+        f.CmbFrom.Text = "10:00"
+        f.CmbTo.Text = "10:30"
+        f.CmdFollow.PerformClick()
+        Assert.Contains("This Doctor Has An Appointment with Animal ,please select another time", Messages)
+        Assert.Equal(2L, Scalar("select count(*) from appointments"))
         Forms.frmApp.Close()
     End Sub
 
