@@ -162,9 +162,9 @@ Partial Public Class FrmAPP_Info
                 Times(1) = StartTimeS
                 Times(2) = EndTimeS
                 ' The first test catches any overlap between the new slot and a stored one, for
-                ' example 09:15–09:45 inside 09:00–10:00 or 09:30–10:30 across it. The ElseIf, for a
-                ' stored slot that lies wholly inside the new one, is already covered by it. Touching
-                ' ends are no clash.
+                ' example 09:15–09:45 inside 09:00–10:00 or 09:30–10:30 across it. The ElseIf, for
+                ' a stored slot that lies wholly inside the new one, is already covered by it.
+                ' Touching ends are no clash.
                 If Times(0) < Times(2) And Times(3) > Times(1) Then
                     ' A clash is reported only when ISEDIT is set. A row whose short-time start
                     ' equals TXTFORM is passed over.

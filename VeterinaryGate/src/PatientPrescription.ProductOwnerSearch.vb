@@ -278,8 +278,7 @@ Partial Public Class PatientPrescription
     Private Sub PASESR1()
         Dim N As Boolean = False
         Try
-            ' An empty box resets SepatientId and leaves the result list as it
-            ' was.
+            ' An empty box resets SepatientId and leaves the result list as it was.
             If Trim(TxtSePatient.Text) = "" Then
                 SepatientId = 0
                 Return

@@ -92,7 +92,8 @@ Partial Public Class frmTreatment
                                 End If
                                 Err.Clear()
                             Case 1
-                                ' Index 0 is the "-Select-" entry and -1 means that nothing is selected.
+                                ' Index 0 is the "-Select-" entry, and -1 means that nothing
+                                ' is selected.
                                 If cmbLab.SelectedIndex <= 0 Then
                                     Err.SetError(cmbLab, "Select an Item")
                                     Exit Sub

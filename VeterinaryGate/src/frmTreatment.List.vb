@@ -185,8 +185,8 @@ Partial Public Class frmTreatment
             cmdDelete.Enabled = AR_Delete
             Exit Sub
         End Try
-        ' Runs only after a successful load. The box is ticked when either value is neither blank nor
-        ' exactly "0", so "0.00" counts as set.
+        ' Runs only after a successful load. The box is ticked when either value is neither blank
+        ' nor exactly "0", so "0.00" counts as set.
         If (Trim(txtInsPrice.Text) = "" Or Trim(txtInsPrice.Text) = "0") And (Trim(txtInsPercent.Text) = "" Or Trim(txtInsPercent.Text) = "0") Then
             cbInsPrice.Checked = False
         Else : cbInsPrice.Checked = True
