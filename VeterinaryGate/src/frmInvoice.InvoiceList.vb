@@ -125,7 +125,7 @@ Partial Public Class frmInvoice
                 cmbScrType.Items.Add("Quotation")
                 cmbScrType.Items.Add("Receipt")
 
-                If Val(txtBalance.Text) > 0 Then
+                If Val(.Rows(CurIndex).Cells(12).Value.ToString) > 0 Then
                     cmbScrType.Items.Add("Balance Payment")
                     cmdEdit.Enabled = True
                 End If
@@ -133,12 +133,12 @@ Partial Public Class frmInvoice
                 cmdSave.Enabled = False
                 ' Inv 0, 1 and 2 select Invoice, Quotation and Receipt, so the three Add calls
                 ' must stay in that order. "Balance Payment" is index 3 and exists only when the
-                ' balance box is positive.
+                ' row's balance is positive.
                 cmbScrType.SelectedIndex = Inv
                 Try
-                    ' Paid is the sum of cells 9 and 10. If either is DBNull, the sum throws and
-                    ' txtPaid keeps its previous text.
-                    txtPaid.Text = (.Rows(CurIndex).Cells(9).Value + .Rows(CurIndex).Cells(10).Value).ToString
+                    ' Paid is the sum of cells 9 and 10. An invoice without payments has DBNull
+                    ' in both, which counts as 0.
+                    txtPaid.Text = (IIf(IsDBNull(.Rows(CurIndex).Cells(9).Value), 0, .Rows(CurIndex).Cells(9).Value) + IIf(IsDBNull(.Rows(CurIndex).Cells(10).Value), 0, .Rows(CurIndex).Cells(10).Value)).ToString
                 Catch ex As Exception
 
                 End Try

@@ -229,21 +229,22 @@ Partial Public Class frmInvoice
             Catch ex As Exception
                 MsgBox("Logo not found in the path!", MsgBoxStyle.Critical, Clinic)
                 Me.Cursor = Cursors.WaitCursor
+                Doctors_Ava.INV_ID_RE = inv_ID
                 Select Case cmdPrintInvo.Text
                     Case "Print Invoice"
                         ' Single quotes are doubled so an invoice number that contains one cannot
                         ' end the report's string literal. In this fallback, receipts use inv_inv
                         ' 2 and quotations use 1.
                         Gs_SelectionFormula = "{invoices.inv_number}='" & txtinvoice.Text.Replace("'", "''") & "'" & " and {invoices.inv_inv}=0"
-                        Gd_Report = RMadule.ReportsType.Qoutation_BRITISH_logo
+                        Gd_Report = RMadule.ReportsType.INVOICE_BRITISH_logo
                         frmReport.Show()
                     Case "Print Receipt"
                         Gs_SelectionFormula = "{invoices.inv_number}='" & txtinvoice.Text.Replace("'", "''") & "'" & " and {invoices.inv_inv}=2"
-                        Gd_Report = RMadule.ReportsType.Qoutation_BRITISH_logo
+                        Gd_Report = RMadule.ReportsType.INVOICE_BRITISH_logo
                         frmReport.Show()
                     Case "Print Qoutation"
                         Gs_SelectionFormula = "{invoices.inv_number}='" & txtinvoice.Text.Replace("'", "''") & "'" & " and {invoices.inv_inv}=1"
-                        Gd_Report = RMadule.ReportsType.INVOICE_BRITISH_logo
+                        Gd_Report = RMadule.ReportsType.Qoutation_BRITISH_logo
                         frmReport.Show()
                 End Select
                 Me.Cursor = Cursors.Default

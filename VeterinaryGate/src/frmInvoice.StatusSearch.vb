@@ -100,18 +100,18 @@ Partial Public Class frmInvoice
         If Not cmbSearTreatment.SelectedIndex = 0 Then
             ' Choosing a treatment swaps in a query that joins inv_treatments and reaches the
             ' owner through inv_patientid rather than the pet. Its PatName turns a null middle or
-            ' last name into an empty string. Its column list has no pet columns and puts
-            ' inv_treatid where inv_status was, so column positions differ from the base query.
+            ' last name into an empty string. Its columns stand where the base query's stand, with
+            ' inv_treatid where inv_status was, so the grid and its row click read both alike.
             Sql = "SELECT invoices.inv_number, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname] AS DocName, " _
             & "[PATIENT_DETAILS].[patient_firstname]+' '+IIf(ISNull([PATIENT_DETAILS].[patient_mi]),'',[PATIENT_DETAILS].[patient_mi])+' '+IIF(IsNull([PATIENT_DETAILS].[patient_lastname]),'',[PATIENT_DETAILS].[patient_lastname]) AS PatName," _
-            & " inv_amounts.inv_amount, invoices.inv_discount, invoices.Inv_NetTotal AS NetFees," _
+            & " Pet_Details.Pet_Name, Pet_Details.Pet_ID, Pet_Details.Pet_Number, inv_amounts.inv_amount, invoices.inv_discount, invoices.Inv_NetTotal AS NetFees," _
             & " Sum(inv_payments.inv_pay_pat) AS SumOfinv_pay_pat, Sum(inv_payments.inv_pay_ins) AS SumOfinv_pay_ins, invoices.inv_id, invoices.Inv_Balance AS Balance," _
             & " invoices.inv_date, invoices.inv_notes, invoices.inv_modeid, invoices.inv_madeby, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname] AS empname," _
             & " invoices.inv_insid, invoices.Inv_Inv, EMPLOYEES.empId, PATIENT_DETAILS.patientId, inv_treatments.inv_treatid, invoices.inv_gropid, invoices.Inv_Balance, invoices.Inv_NetTotal," _
             & " invoices.Inv_Tax1Val, invoices.Inv_Tax2Val, invoices.Inv_Paid_App, invoices.InvRefund,Inv_Out" _
-            & " FROM ((((invoices LEFT JOIN inv_payments ON invoices.inv_id = inv_payments.inv_id) LEFT JOIN EMPLOYEES ON invoices.inv_doctorid = EMPLOYEES.empId) INNER JOIN PATIENT_DETAILS ON invoices.inv_patientid = PATIENT_DETAILS.patientId) INNER JOIN inv_amounts ON invoices.inv_id = inv_amounts.inv_id) INNER JOIN inv_treatments ON invoices.inv_id = inv_treatments.inv_id "
+            & " FROM (((((invoices LEFT JOIN inv_payments ON invoices.inv_id = inv_payments.inv_id) LEFT JOIN EMPLOYEES ON invoices.inv_doctorid = EMPLOYEES.empId) INNER JOIN PATIENT_DETAILS ON invoices.inv_patientid = PATIENT_DETAILS.patientId) INNER JOIN inv_amounts ON invoices.inv_id = inv_amounts.inv_id) INNER JOIN inv_treatments ON invoices.inv_id = inv_treatments.inv_id) LEFT JOIN Pet_Details ON invoices.Inv_PetId = Pet_Details.Pet_ID "
 
-            Sql2 = " GROUP BY invoices.inv_number, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname], [PATIENT_DETAILS].[patient_firstname]+' '+IIf(ISNull([PATIENT_DETAILS].[patient_mi]),'',[PATIENT_DETAILS].[patient_mi])+' '+IIF(IsNull([PATIENT_DETAILS].[patient_lastname]),'',[PATIENT_DETAILS].[patient_lastname]), inv_amounts.inv_amount, invoices.inv_discount, invoices.Inv_NetTotal, invoices.inv_id, invoices.Inv_Balance, invoices.inv_date, invoices.inv_notes, invoices.inv_modeid, invoices.inv_madeby, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname], invoices.inv_insid, invoices.Inv_Inv, EMPLOYEES.empId, PATIENT_DETAILS.patientId, inv_treatments.inv_treatid, invoices.inv_gropid, invoices.Inv_Tax1Val, invoices.Inv_Tax2Val, invoices.Inv_Paid_App, invoices.InvRefund, ([inv_amounts].[inv_amount]-(([inv_amounts].[inv_amount]*[invoices].[inv_discount])/100)),Inv_Out"
+            Sql2 = " GROUP BY invoices.inv_number, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname], [PATIENT_DETAILS].[patient_firstname]+' '+IIf(ISNull([PATIENT_DETAILS].[patient_mi]),'',[PATIENT_DETAILS].[patient_mi])+' '+IIF(IsNull([PATIENT_DETAILS].[patient_lastname]),'',[PATIENT_DETAILS].[patient_lastname]), Pet_Details.Pet_Name, Pet_Details.Pet_ID, Pet_Details.Pet_Number, inv_amounts.inv_amount, invoices.inv_discount, invoices.Inv_NetTotal, invoices.inv_id, invoices.Inv_Balance, invoices.inv_date, invoices.inv_notes, invoices.inv_modeid, invoices.inv_madeby, [EMPLOYEES].[emp_firstname]+' '+[EMPLOYEES].[emp_lastname], invoices.inv_insid, invoices.Inv_Inv, EMPLOYEES.empId, PATIENT_DETAILS.patientId, inv_treatments.inv_treatid, invoices.inv_gropid, invoices.Inv_Tax1Val, invoices.Inv_Tax2Val, invoices.Inv_Paid_App, invoices.InvRefund, ([inv_amounts].[inv_amount]-(([inv_amounts].[inv_amount]*[invoices].[inv_discount])/100)),Inv_Out"
 
             If Sql3 = "" Then
                 Sql3 = " where inv_treatid=" & GetItemData(cmbSearTreatment)

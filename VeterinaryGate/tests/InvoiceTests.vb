@@ -128,6 +128,11 @@ Public Class InvoiceTests
         Assert.Equal("REX", frm.cmbPatient.Text)
         frm.cmdPrintInvo.PerformClick()
         Assert.Contains("Parameter Pm-INVOICES.inv_id = 1", Forms.frmReport.rptViewer.ShownLines)
+        ' A logo that is not there still prints the invoice on the invoice report.
+        Scalar("update Setup set setup_logo = 'missing.jpg'")
+        frm.cmdPrintInvo.PerformClick()
+        Assert.Contains("Logo not found in the path!", Messages)
+        Assert.Equal(RMadule.ReportsType.INVOICE_BRITISH_logo, Gd_Report)
         frm.cmbScrType.SelectedIndex = 3
         frm.TxtPpaid.Text = "84.55"
         Assert.Equal("0", frm.txtBalance.Text)
@@ -142,6 +147,27 @@ Public Class InvoiceTests
         frm.cmbScrType.SelectedIndex = 2
         frm.cmdEdit.PerformClick()
         Assert.Equal(1L, Scalar("select inv_status from Invoices where Inv_Inv = 2"))
+        ' A quotation has no payment row. Clicked after the paid invoice it shows nothing paid,
+        ' and the paid invoice clicked after it offers no balance payment.
+        frm.cmdClear.PerformClick()
+        ChooseRex(frm)
+        AddLine(frm, "Blood test", "1")
+        frm.cmbScrType.SelectedIndex = 1
+        frm.cmbPayMode.SelectedIndex = 1
+        frm.cmdSave.PerformClick()
+        frm.CmdSearch.PerformClick()
+        ClickRow(frm.gridViewInv, 2)
+        ClickRow(frm.gridViewInv, 0)
+        Assert.Equal("0", frm.txtPaid.Text)
+        Assert.Equal("Unpaid", frm.txtStatus.Text)
+        ClickRow(frm.gridViewInv, 2)
+        Assert.Equal(3, frm.cmbScrType.Items.Count)
+        ' With a charge chosen the rows keep their columns, the animal among them.
+        frm.cmbSearTreatment.SelectedIndex = frm.cmbSearTreatment.FindStringExact("Blood test")
+        frm.CmdSearch.PerformClick()
+        Assert.Equal("REX", frm.gridViewInv.Rows(0).Cells(3).Value)
+        ClickRow(frm.gridViewInv, 0)
+        Assert.Equal("Print Qoutation", frm.cmdPrintInvo.Text)
         Done()
     End Sub
 
