@@ -295,11 +295,10 @@ Partial Public Class frmPatMedical
         ' shifts which column each line affects.
         With gridPatMed
 
-            .Columns(1).HeaderCell.Value = "Animal Name"
-            .Columns(2).HeaderCell.Value = "Doctor"
+            .Columns(0).Visible = False
+            .Columns(1).HeaderCell.Value = "Last Visit"
+            .Columns(2).HeaderCell.Value = "Visits"
             .Columns(3).Visible = False
-            .Columns(4).Visible = False
-            .Columns(5).Visible = False
         End With
 
 

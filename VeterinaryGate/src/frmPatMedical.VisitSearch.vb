@@ -103,8 +103,8 @@ Partial Public Class frmPatMedical
             cmd.CommandText = SelectQ & "Order By RX.rxId DESC"
         End If
 
-        ' wCond is cleared so the pet list query starts its own set of conditions. Nothing from
-        ' the visit query above carries over.
+        ' wCond is cleared so the pet list query starts its own set of conditions. Of the visit
+        ' query above only the text search carries over, after the sex filter.
         wCond = ""
         'select Pet
         If cmbsepet.SelectedIndex <> 0 Then
@@ -178,6 +178,8 @@ Partial Public Class frmPatMedical
                 wCond = wCond & " and patient_details.patient_sex=" & GetItemData(cmbsesex, -1)
             End If
         End If
+        ' The doctor filter always fills wCond, so the text search is appended with " and ".
+        If cmbsetxtsearch.SelectedIndex > 0 Then wCond = wCond & " and RX." & Choose(cmbsetxtsearch.SelectedIndex, "rx_complaints", "rx_tests", "rx_results") & " like ?"
         If wCond = "" Then
             SelectQ = "SELECT Pet_Details.Pet_ID, Pet_Details.Pet_Name AS [Animal], IIf(Patient_Details.Pet_Owner_Sp=0,PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname,PATIENT_DETAILS.patient_firstname) AS [Owner], EMPLOYEES.emp_firstname+' '+EMPLOYEES.emp_lastname AS Doctor, " & _
             "Count(RX.rxId) AS Visits, Pet_Details.Pet_Owner_Id " & _
@@ -194,10 +196,14 @@ Partial Public Class frmPatMedical
             SelectQ = SelectQ & " GROUP BY Pet_Details.Pet_ID, Pet_Details.Pet_Name, IIf(Patient_Details.Pet_Owner_Sp=0,PATIENT_DETAILS.patient_firstname+' '+PATIENT_DETAILS.patient_lastname,PATIENT_DETAILS.patient_firstname), PATIENT_DETAILS.patient_firstname, PATIENT_DETAILS.patient_mi, PATIENT_DETAILS.patient_lastname, EMPLOYEES.emp_firstname, EMPLOYEES.emp_lastname, Pet_Details.Pet_Owner_Id "
         End If
         cmd.CommandText = SelectQ
+        ' The search text is the one parameter, a starts-with match as in the visit query.
+        cmd.Parameters.Clear()
+        If cmbsetxtsearch.SelectedIndex > 0 Then cmd.Parameters.AddWithValue("@Text", Trim(txtsearch.Text) & "%")
         ad.SelectCommand = cmd
         ' Both grids load into the same DataSet table name "RX", so the table is cleared first.
         ' Fill then holds only this query's rows instead of adding them to the previous result.
         ad.Fill(ds, "RX")
+        cmd.Parameters.Clear()
         With gridPatMed
             .DataSource = ds.Tables("RX")
 

@@ -68,7 +68,12 @@ Public Class MedicalTests
         Assert.Equal("2|1|12.5|38.6|40.0|120.0|80.0|20.0|COUGH|X-RAY|CLEAR|V20.2Routine health check|" & Today.ToShortDateString,
                      Scalar("select RX_Pet||'|'||rx_doctor||'|'||rx_weight||'|'||rx_temperator||'|'||rx_height||'|'||rx_systolic||'|'||rx_diastolic||'|'||rx_respiration||'|'||rx_complaints||'|'||rx_tests||'|'||rx_results||'|'||rx_diagnosistxt||'|'||rx_visited_date from rx where rxId=1"))
 
-        ' Found again by the owner's name, then the pet's visit history.
+        ' Found by the start of a complaint, then by the owner's name, then the pet's visit history.
+        frm.cmbsetxtsearch.SelectedIndex = 1
+        frm.txtsearch.Text = "LIMP"
+        frm.cmdSearch.PerformClick()
+        Assert.Equal({"BELLA"}, frm.gridPatMed.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Animal").Value))
+        frm.cmbsetxtsearch.SelectedIndex = 0
         PickOwner(frm.TxtSePatient, frm.GrdSePatient, "LEE")
         frm.cmdSearch.PerformClick()
         Assert.Equal({"BELLA"}, frm.gridPatMed.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Animal").Value))
