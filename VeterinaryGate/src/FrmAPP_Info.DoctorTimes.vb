@@ -158,7 +158,7 @@ Partial Public Class FrmAPP_Info
             CmbTo.SelectedIndex = 0
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Clinic)
         End Try
         Me.Cursor = Cursors.Default
     End Sub

@@ -358,7 +358,7 @@ Public Class frmnewPatPhoto
                     State()
                     ' The shared reader is closed before cmd runs ExecuteReader again.
                     Dr.Close()
-                    cmd.CommandText = "select Rxphotos.patientId from Rxphotos where patientId=" & GetItemData(cmbPatient) & " and doctorid=" & GetItemData(cmbdoctor)
+                    cmd.CommandText = "select Rxphotos.patientId from Rxphotos where PetID=" & GetItemData(cmbPatient) & " and doctorid=" & GetItemData(cmbdoctor)
                     Dr = cmd.ExecuteReader
                     ' Any matching row stops the save with a message, and nothing is copied or
                     ' inserted.

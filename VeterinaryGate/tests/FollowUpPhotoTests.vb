@@ -158,6 +158,18 @@ Public Class FollowUpPhotoTests
         f.cmdDelete.PerformClick()
         Assert.Equal(0L, Scalar("select count(*) from Rxphotos"))
         Assert.False(Directory.Exists(Folder(dir)))
+
+        ' A second record for a pet and doctor that have one is refused; TOM's id is not his owner's.
+        Scalar("insert into Pet_Details (Pet_Owner_Id, Pet_Name, Pet_Doctor) values (1, 'TOM', 1)")
+        For i As Integer = 1 To 2
+            f.Txtpatient.Text = "smi"
+            ClickRow(f, f.grdpatient, 0)
+            f.cmbPatient.SelectedIndex = f.cmbPatient.FindStringExact("TOM")
+            SelectCombo(f.cmbdoctor, 1)
+            f.cmdSave.PerformClick()
+        Next
+        Assert.Contains("The Pet already exists", Messages)
+        Assert.Equal(1L, Scalar("select count(*) from Rxphotos where PetID = 2"))
         CloseMain()
     End Sub
 
